@@ -1,0 +1,178 @@
+Namespace MyTask
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    'Required by the Windows Form Designer
+    Private _components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' Windows Forms timers tick on the UI thread through the message loop, so their handlers may
+    ''' update bars and labels directly. A handler that blocks also holds up every other timer and
+    ''' the whole window, and no timer ticks while that thread is busy.
+    ''' </summary>
+    Friend WithEvents CpuUsageStartMonitorTimer As System.Windows.Forms.Timer
+    Friend WithEvents InitProcessUsageTimer As System.Windows.Forms.Timer
+    Friend WithEvents ProcessUsageImageList As System.Windows.Forms.ImageList
+    Friend WithEvents ProcessUsageStartMonitorTimer As System.Windows.Forms.Timer
+    Friend WithEvents InputStartMonitorTimer As System.Windows.Forms.Timer
+    Friend WithEvents NetworkTrafficStartupTimer As System.Windows.Forms.Timer
+    Friend WithEvents NetworkTrafficStartMonitorTimer As System.Windows.Forms.Timer
+    Friend WithEvents TakeRestStartMonitorTimer As System.Windows.Forms.Timer
+    Friend WithEvents FileBrowseDialog As System.Windows.Forms.OpenFileDialog
+    ''' <summary>
+    ''' A NotifyIcon stays in the notification area until it is hidden or disposed. If the process
+    ''' ends while it is still visible, the icon remains until the pointer passes over it.
+    ''' </summary>
+    Friend WithEvents TrayIcon2 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents ProgramNameColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents IdColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents btiAddUSBEvent As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btiUSBRemove As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents btiUSBRemoveAll As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents Panel12 As System.Windows.Forms.Panel
+    Friend WithEvents livUSBEvent As System.Windows.Forms.ListView
+    Friend WithEvents UsbDeviceColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents UsbDeviceSerialColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents UsbActionTagColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents cboPlugInOut As System.Windows.Forms.ComboBox
+    Friend WithEvents ActionColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents UsbPluginOutColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents UsbPluginOutTagColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents panActionType As System.Windows.Forms.Panel
+    Friend WithEvents cboActionType As System.Windows.Forms.ComboBox
+    Friend WithEvents lblSelectAction As System.Windows.Forms.Label
+    Friend WithEvents TabControl1 As DevComponents.DotNetBar.TabControl
+    Friend WithEvents TabControlPanel1 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents panURL As System.Windows.Forms.Panel
+    Friend WithEvents txtURL As System.Windows.Forms.TextBox
+    Friend WithEvents taiURL As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel5 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents panKillProcess As System.Windows.Forms.Panel
+    Friend WithEvents CBProcessList As System.Windows.Forms.ComboBox
+    Friend WithEvents txtKillProcess As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents taiKillProcess As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel4 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents panReminder As System.Windows.Forms.Panel
+    Friend WithEvents txtReminder As System.Windows.Forms.TextBox
+    Friend WithEvents pibTestSound As System.Windows.Forms.PictureBox
+    Friend WithEvents txtReminderSoundFile As System.Windows.Forms.TextBox
+    Friend WithEvents pibTipSound As System.Windows.Forms.PictureBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents lblReminderSecond As System.Windows.Forms.Label
+    Friend WithEvents NUDReminderTime As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblReminderDuration As System.Windows.Forms.Label
+    Friend WithEvents taiReminder As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel3 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents panShutdown As System.Windows.Forms.Panel
+    Friend WithEvents lblCountdownSecond As System.Windows.Forms.Label
+    Friend WithEvents nudCountdownDuration As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkCountdown As System.Windows.Forms.CheckBox
+    Friend WithEvents taiShutdown As DevComponents.DotNetBar.TabItem
+    Friend WithEvents TabControlPanel2 As DevComponents.DotNetBar.TabControlPanel
+    Friend WithEvents panRunFile As System.Windows.Forms.Panel
+    Friend WithEvents txtRunningParameters As System.Windows.Forms.TextBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents lblMinutes As System.Windows.Forms.Label
+    Friend WithEvents nudRunningTime As System.Windows.Forms.NumericUpDown
+    Friend WithEvents chkRunningTime As System.Windows.Forms.CheckBox
+    Friend WithEvents picOpenFolder As System.Windows.Forms.PictureBox
+    Friend WithEvents txtFileURL As System.Windows.Forms.TextBox
+    Friend WithEvents taiRunFile As DevComponents.DotNetBar.TabItem
+    Friend WithEvents panReminderSoundFile As System.Windows.Forms.Panel
+    Friend WithEvents Panel7 As System.Windows.Forms.Panel
+    Friend WithEvents btnXViewTaskScheduler As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents btnXClose As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents OkButton As DevComponents.DotNetBar.ButtonX
+
+    Private DefaultTabItem As DevComponents.DotNetBar.SuperTabItem
+    ''' <summary>
+    ''' Until they are assigned, Boolean fields start False and String and object fields start
+    ''' Nothing. Every Is...Monitoring flag therefore begins off, and code that reads a counter,
+    ''' task, file path or task name before it is set gets Nothing.
+    ''' </summary>
+    Private IsInitialized As Boolean
+    Private IsMonitoringEnabled As Boolean
+    Private SelectedTaskName As String
+    Private ReminderSeconds As Integer
+    Private RestIntervalMinutes As Integer
+    Private RunningFilePath As String
+    Private RunningParameters As String
+    ''' <summary>
+    ''' The Global qualifier resolves the name from the root namespace, so a type or namespace
+    ''' called TaskScheduler inside MyTask cannot capture it.
+    ''' </summary>
+    Private TaskSchedulerService As Global.TaskScheduler.ScheduledTasks
+    Private CurrentTask As Global.TaskScheduler.Task
+    Private IsCpuMonitoring As Boolean
+    ''' <summary>
+    ''' The three PerformanceCounter fields are components and IDisposable, so replacing one without
+    ''' disposing the old one keeps its resources until finalization. If a counter reads a rate such
+    ''' as processor time, its first NextValue returns 0 because a rate needs two samples.
+    ''' </summary>
+    Private CpuUsageCounter As System.Diagnostics.PerformanceCounter
+    ''' <summary>
+    ''' NumericUpDown.Value is Decimal, so copying a control value into these Integer fields needs a
+    ''' conversion that drops any fraction. CInt rounds half to even, so 2.5 becomes 2 and 3.5
+    ''' becomes 4.
+    ''' </summary>
+    Private CpuThresholdPercent As Integer
+    Private CpuDurationSeconds As Integer
+    Private LastCpuSampleTime As Long
+    Private IsCpuAboveThreshold As Boolean
+    Private IsProcessUsageMonitoring As Boolean
+    Private ProcessThresholdPercent As Integer
+    Private LastProcessTime As Long
+    Private ProcessDurationSeconds As Integer
+    Private IsInputMonitoring As Boolean
+    Private IsNetworkMonitoring As Boolean
+    ''' <summary>
+    ''' Global again keeps a name declared inside MyTask from shadowing SystemNative.
+    ''' </summary>
+    Private InputInfo As Global.SystemNative.TaskSettings.LastInputInfo
+    Private PreviousIdleTime As Long
+    Private PreviousKernelTime As Long
+    Private PreviousUserTime As Long
+    Private CurrentIdleTime As Long
+    Private CurrentKernelTime As Long
+    Private CurrentUserTime As Long
+    Private ElapsedIdleTime As Long
+    Private ElapsedKernelTime As Long
+    Private ElapsedUserTime As Long
+    Private ProcessTimeCounter As System.Diagnostics.PerformanceCounter
+    Private NetworkTrafficCounter As System.Diagnostics.PerformanceCounter
+    Private LastNetworkBytes As Long
+    Private NetworkThresholdKbps As Integer
+    Private PendingStatusText As String
+    Private IsTakeRestMonitoring As Boolean
+    Private LastInputTime As Long
+    Private TakeRestCount As Integer
+    Private IsSessionEventMonitoring As Boolean
+    Private IsUsbMonitoring As Boolean
+
+    'Monitor USB
+    Friend WithEvents UsbInsertWatcher As System.Management.ManagementEventWatcher
+    ''' <summary>
+    ''' Both USB watchers raise EventArrived on a background thread, not the UI thread, so their
+    ''' handlers must use Invoke or BeginInvoke before touching livUSBEvent, lbiUSBEventStatus or
+    ''' any other control. Because the fields are WithEvents, assigning a new watcher moves the
+    ''' Handles-clause handlers onto it and assigning Nothing detaches them, but neither step stops
+    ''' or disposes the previous watcher.
+    ''' </summary>
+    Friend WithEvents UsbRemovalWatcher As System.Management.ManagementEventWatcher
+
+    ''' <summary>
+    ''' This flag is separate from IsMonitoringEnabled and from the per-monitor Is...Monitoring
+    ''' flags, so changing one does not change the others.
+    ''' </summary>
+    Private IsAutoMonitorEnabled As Boolean
+
+End Class
+End Namespace
