@@ -19,7 +19,7 @@ Partial Public Class frmMain
     Friend WithEvents UsbEventColumn12 As System.Windows.Forms.ColumnHeader
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.Text = AppInfoHolder.AppInfo.Info.Title & " v" & AppInfoHolder.AppInfo.Info.Version.Major & "." & AppInfoHolder.AppInfo.Info.Version.Minor
+        Me.Text = My.Application.Info.Title & " v" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor
 
         ' End stops the process at once, before the form is ever shown.
         If DetectWindowsVersion.WindowsVersionOK() = False Then
@@ -32,6 +32,8 @@ Partial Public Class frmMain
 
         Me.CenterToScreen()
         Me.ApplyDpiScaling()
+        CpuUsageCounter = New System.Diagnostics.PerformanceCounter
+        TaskSchedulerService = New Global.TaskScheduler.ScheduledTasks
 
         ' The Tag is set before any of the automatic OkButton clicks further down.
         Me.OkButton.Tag = "Запуск"
@@ -106,7 +108,7 @@ Partial Public Class frmMain
 
         ' Item heights are multiplied by 3.5 and 4.5, so half a row stays visible below the last
         ' full row.
-        Me.clbWeekDay.Height = Me.clbWeekDay.GetItemHeight(0) * 3.5
+        Me.clbWeekDay.Height = Me.clbWeekDay.ItemHeight * 3.5
         ' This scales the current width in place. Running this method twice would apply the scale
         ' twice.
         Me.clbWeekDay.ColumnWidth *= dpiScale
@@ -140,7 +142,7 @@ Partial Public Class frmMain
         ' Closing is confirmed only while monitoring is on. Answering No cancels the close and
         ' keeps the program running.
         If IsMonitoringEnabled Then
-            If MessageBox.Show("Ваша система отслеживается, Вы уверены отменить эту программу?", AppInfoHolder.AppInfo.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+            If MessageBox.Show("Ваша система отслеживается, Вы уверены отменить эту программу?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
             End If
         End If

@@ -70,7 +70,8 @@ Partial Public Class frmMain
     Private Function ValidateActionInput() As Boolean
         If cboActionType.SelectedValue.ToString = PublicEnum.EnumActionType.RunFile.ToString OrElse _
         cboActionType.SelectedValue.ToString = PublicEnum.EnumActionType.OpenURL.ToString Then
-            If txtFileURL.Text = "" Then
+            ' The URL is typed on the URL page, the file on the RunFile page.
+            If If(cboActionType.SelectedValue.ToString = PublicEnum.EnumActionType.OpenURL.ToString, txtURL.Text, txtFileURL.Text) = "" Then
                 MessageBox.Show("Пожалуйста, введите или выберите файл или URL!", _
                 Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
@@ -362,7 +363,7 @@ Partial Public Class frmMain
                 CurrentTask.Parameters = txtKillProcess.Text
             Case PublicEnum.EnumActionType.OpenURL.ToString
                 CurrentTask.ApplicationName = TaskSettings.LaunchTaskCommandPath
-                CurrentTask.Parameters = cboActionType.SelectedValue.ToString & " " & txtFileURL.Text
+                CurrentTask.Parameters = cboActionType.SelectedValue.ToString & " " & txtURL.Text
             Case PublicEnum.EnumActionType.TurnOffMonitor.ToString, PublicEnum.EnumActionType.LaunchScreenSaver.ToString
                 CurrentTask.ApplicationName = TaskSettings.LaunchTaskCommandPath
                 CurrentTask.Parameters = cboActionType.SelectedValue.ToString

@@ -260,6 +260,8 @@ Partial Public Class frmMain
             ' is divided by the core count to get a share of the whole machine. For example, 200
             ' on 4 cores gives 50%.
             ProcessDurationSeconds = CInt(CInt(CpuUsageCounter.NextValue) / Environment.ProcessorCount)
+            ' Mono's counter reads 0 for a process that has exited; this throws for it instead.
+            Process.GetProcessById(CInt(livPrograms.SelectedItems.Item(0).SubItems(1).Text))
             lbiProcessUsageProcessorTime.Text = livPrograms.SelectedItems.Item(0).Text.Split("."c)(0) & " использует ЦП: " & ProcessDurationSeconds.ToString & "%"
             System.Windows.Forms.Application.DoEvents()
             IsInputMonitoring = False
@@ -324,8 +326,8 @@ Partial Public Class frmMain
                 ' button and the stopped timer as they were.
                 Dim pID As Integer = livPrograms.SelectedItems(0).SubItems(1).Text
                 Dim p As Process = Process.GetProcessById(pID)
-                ' The counter instance is chosen by process name, not by ID.
-                CpuUsageCounter = New System.Diagnostics.PerformanceCounter("Process", "% Processor Time", p.ProcessName, True)
+                ' Windows names the counter instance by process name; Mono names it by process ID.
+                CpuUsageCounter = New System.Diagnostics.PerformanceCounter("Process", "% Processor Time", If(Type.GetType("Mono.Runtime") Is Nothing, p.ProcessName, pID.ToString), True)
                 OkButton.Enabled = True
                 ProcessUsageTimer.Enabled = True
             Else
@@ -387,13 +389,13 @@ Partial Public Class frmMain
     Private Function IsInputIdleTimeExceeded(ByVal TimeSecondInputStart As Long) As Boolean
         Try
 
-            ' The return value is not used. The call only refreshes _Last_MouseKeyboardInput,
+            ' The return value is not used. The call only refreshes InputInfo,
             ' which the comparison below reads.
             GetIdleTime()
-            ' dwTime changes whenever new keyboard or mouse input arrives. Each change restarts
+            ' IdleTime changes whenever new keyboard or mouse input arrives. Each change restarts
             ' the idle baseline, so only an unbroken quiet period counts.
-            If PreviousIdleTime <> _Last_MouseKeyboardInput.dwTime Then
-                PreviousIdleTime = _Last_MouseKeyboardInput.dwTime
+            If PreviousIdleTime <> InputInfo.IdleTime Then
+                PreviousIdleTime = InputInfo.IdleTime
                 PreviousKernelTime = Environment.TickCount
                 ' For example, 10 min with 90 s since the baseline gives (600000 - 90000) / 1000 =
                 ' 510 s left.
@@ -416,11 +418,11 @@ Partial Public Class frmMain
     Private Function GetIdleTime() As Long
         Dim LastInputTicks As Long
         Try
-            ' GetLastInputInfo requires cbSize to be set to the structure size before the call.
-            _Last_MouseKeyboardInput.cbSize = Marshal.SizeOf(_Last_MouseKeyboardInput)
-            Dim executed = TaskSettings.GetLastInputInfo(_Last_MouseKeyboardInput)
+            ' GetLastInputInfo requires Size to be set to the structure size before the call.
+            InputInfo.Size = Marshal.SizeOf(InputInfo)
+            Dim executed = TaskSettings.GetLastInputInfo(InputInfo)
             If Not executed Then Return 0
-            LastInputTicks = Environment.TickCount - _Last_MouseKeyboardInput.dwTime
+            LastInputTicks = Environment.TickCount - InputInfo.IdleTime
             Return LastInputTicks
         Catch
         End Try

@@ -5,6 +5,7 @@ Imports System.Threading
 Imports System.Management
 Imports DevComponents.DotNetBar
 Imports W7MPCL
+Imports SystemNative
 Namespace MyTask
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
@@ -90,11 +91,10 @@ Partial Public Class frmMain
 
                 FillWeekDays()
 
-            Else
-
-                txtTaskName_TextChanged(Nothing, Nothing)
-
             End If
+
+            txtTaskName_TextChanged(Nothing, Nothing)
+
         ElseIf SuperTabControl1.SelectedTab Is stiCPUUsage Then
 
             If Not IsCpuAboveThreshold Then
@@ -137,9 +137,6 @@ Partial Public Class frmMain
                 TakeRestTimer.Enabled = True
                 OkButton.Enabled = True
             End If
-            ' The rest tab always resets the action type to a notification message, whatever was
-            ' chosen before.
-            cboActionType.SelectedValue = PublicEnum.EnumActionType.NotifyMessage.ToString
 
         ElseIf SuperTabControl1.SelectedTab Is stiUSBEvent Then
 
@@ -222,6 +219,375 @@ Partial Public Class frmMain
         Me.TrayIcon.Visible = True
         Me.ShowInTaskbar = False
         Me.Hide()
+    End Sub
+
+#End Region
+
+#Region "OkButton_Click"
+
+    ''' <summary>
+    ''' The Tag says what the button does now: "Запуск" starts what the selected tab offers,
+    ''' "Стоп" stops the monitor that runs.
+    ''' </summary>
+    Private Sub OkButton_Click(sender As Object, e As EventArgs) Handles OkButton.Click
+        If OkButton.Tag = "Запуск" Then
+            If Not ValidateActionInput() Then Exit Sub
+            If SuperTabControl1.SelectedTab Is stiScheduledTask Then
+                ScheduleTask()
+            ElseIf SuperTabControl1.SelectedTab Is stiCPUUsage Then
+                CPUUsageStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiProcessUsage Then
+                ProcessUsageStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiMonitorInput Then
+                InputStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiNetworkTraffic Then
+                NetworkTrafficStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiTakeRest Then
+                TakeRestStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiUSBEvent Then
+                UsbEventStartMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiSessionEvents Then
+                SessionEventStartMonitor()
+            End If
+        Else
+            If SuperTabControl1.SelectedTab Is stiCPUUsage Then
+                CPUUsageStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiProcessUsage Then
+                ProcessUsageStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiMonitorInput Then
+                InputStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiNetworkTraffic Then
+                NetworkTrafficStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiTakeRest Then
+                TakeRestStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiUSBEvent Then
+                UsbEventStopMonitor()
+            ElseIf SuperTabControl1.SelectedTab Is stiSessionEvents Then
+                SessionEventStopMonitor()
+            End If
+        End If
+    End Sub
+
+#End Region
+
+#Region "Auto Monitor"
+
+    Private Const RunKeyPath As String = "Software\Microsoft\Windows\CurrentVersion\Run"
+
+    ''' <summary>
+    ''' The program starts at logon with the argument while a Run value named after it holds
+    ''' MyTask.exe's path and the argument.
+    ''' </summary>
+    Private Function IsAutoMonitorSet(argument As String) As Boolean
+        Return MyClsREG_SZ.GetRegValue(Registry.CurrentUser, RunKeyPath, Application.ProductName & argument, "") <> ""
+    End Function
+
+    Private Sub SetAutoMonitor(argument As String, enabled As Boolean)
+        If enabled Then
+            MyClsREG_SZ.SetRegValue(Registry.CurrentUser, RunKeyPath, Application.ProductName & argument, """" & Application.ExecutablePath & """ " & argument)
+        Else
+            Using runKey As RegistryKey = Registry.CurrentUser.CreateSubKey(RunKeyPath)
+                runKey.DeleteValue(Application.ProductName & argument, False)
+            End Using
+        End If
+    End Sub
+
+#End Region
+
+#Region "Take Rest"
+
+    ''' <summary>
+    ''' A pause in input this long counts as a rest.
+    ''' </summary>
+    Private Const RestPauseSeconds As Integer = 300
+
+    Private Sub LoadRestSettings()
+        Try
+            nudTakeRestInterval.Value = TaskSettings.RestInterval
+        Catch
+        End Try
+        chbTaskRestBeep.Checked = TaskSettings.RestBeep
+        chkRestAutoMonitor.Checked = IsAutoMonitorSet(TaskSettings.EnumTaskType.Rest.ToString)
+        OkButton.Enabled = True
+        ' This flag gates saving the interval and is set only after the stored value is loaded.
+        IsSessionEventMonitoring = True
+    End Sub
+
+    Public Sub TakeRestStartMonitor()
+        TakeRestTimer.Enabled = False
+        lbiTakeRestStatus.Text = "Отслеживание"
+        System.Windows.Forms.Application.DoEvents()
+        lbiTakeRestRemainSecond.Visible = True
+        lbiTakeRestCounts.Visible = True
+        ' The rest prompt is a notification message, whatever the action list shows.
+        SelectedTaskName = PublicEnum.EnumActionType.NotifyMessage.ToString
+        RestIntervalMinutes = Convert.ToInt32(nudTakeRestInterval.Value)
+        LastInputTime = Environment.TickCount
+        SetRunningState(False)
+        TakeRestTimer.Enabled = True
+    End Sub
+
+    Public Sub TakeRestStopMonitor()
+        TakeRestTimer.Enabled = False
+        lbiTakeRestStatus.Text = "Не задано"
+        System.Windows.Forms.Application.DoEvents()
+        lbiTakeRestRemainSecond.Visible = False
+        SetRunningState(True)
+    End Sub
+
+    Private Sub TakeRestTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeRestTimer.Tick
+        TakeRestTimer.Enabled = False
+        If IsMonitoringEnabled Then
+            ' The interval counts from LastInputTime; a long pause in input counts as a rest and
+            ' starts it again, so it counts down only while the user is at the computer.
+            If GetIdleTime() >= RestPauseSeconds * 1000 Then
+                LastInputTime = Environment.TickCount
+            End If
+            Dim remainSeconds As Integer = CInt(RestIntervalMinutes * 60 - (Environment.TickCount - LastInputTime) / 1000)
+            lbiTakeRestRemainSecond.Text = "Осталось: " & remainSeconds & "s"
+            System.Windows.Forms.Application.DoEvents()
+            If chbTaskRestBeep.Checked AndAlso remainSeconds <= ReminderSeconds Then Console.Beep()
+            If remainSeconds <= 0 Then
+                ExecuteAction()
+                TakeRestCount += 1
+                lbiTakeRestCounts.Text = "Отдых: " & TakeRestCount
+                LastInputTime = Environment.TickCount
+            End If
+        End If
+        TakeRestTimer.Enabled = True
+    End Sub
+
+    Private Sub nudTakeRestInterval_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudTakeRestInterval.ValueChanged
+        If IsSessionEventMonitoring Then
+            TaskSettings.RestInterval = Convert.ToInt32(nudTakeRestInterval.Value)
+        End If
+    End Sub
+
+    Private Sub chbTaskRestBeep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbTaskRestBeep.CheckedChanged
+        TaskSettings.RestBeep = chbTaskRestBeep.Checked
+    End Sub
+
+    Private Sub chkRestAutoMonitor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRestAutoMonitor.CheckedChanged
+        SetAutoMonitor(TaskSettings.EnumTaskType.Rest.ToString, chkRestAutoMonitor.Checked)
+    End Sub
+
+#End Region
+
+#Region "Event Lists"
+
+    ''' <summary>
+    ''' Each row is kept as its tick followed by its cells, joined by "#-#".
+    ''' </summary>
+    Private Function EventListToStrings(ByVal listView As ListView) As String()
+        Dim rows As New List(Of String)
+        For Each item As ListViewItem In listView.Items
+            Dim cells As New List(Of String) From {item.Checked.ToString}
+            For Each cell As ListViewItem.ListViewSubItem In item.SubItems
+                cells.Add(cell.Text)
+            Next
+            rows.Add(String.Join("#-#", cells))
+        Next
+        Return rows.ToArray()
+    End Function
+
+    Private Sub StringsToEventList(ByVal rows() As String, ByVal listView As ListView)
+        listView.Items.Clear()
+        If rows Is Nothing Then Exit Sub
+        For Each row As String In rows
+            Dim cells() As String = Split(row, "#-#")
+            Dim item As New ListViewItem(cells.Skip(1).ToArray())
+            item.Checked = CBool(cells(0))
+            listView.Items.Add(item)
+        Next
+    End Sub
+
+#End Region
+
+#Region "Session Events"
+
+    Private Sub LoadSessionEventSettings()
+        Try
+            Dim arrSessionEvent As New ArrayList()
+            arrSessionEvent.Add("Блокировка сеанса" & "#-#" & SessionSwitchReason.SessionLock.ToString)
+            arrSessionEvent.Add("Разблокировка сеанса" & "#-#" & SessionSwitchReason.SessionUnlock.ToString)
+            arrSessionEvent.Add("Вход в систему" & "#-#" & SessionSwitchReason.SessionLogon.ToString)
+            arrSessionEvent.Add("Выход из системы" & "#-#" & SessionSwitchReason.SessionLogoff.ToString)
+            arrSessionEvent.Add("Подключение консоли" & "#-#" & SessionSwitchReason.ConsoleConnect.ToString)
+            arrSessionEvent.Add("Отключение консоли" & "#-#" & SessionSwitchReason.ConsoleDisconnect.ToString)
+            arrSessionEvent.Add("Удалённое подключение" & "#-#" & SessionSwitchReason.RemoteConnect.ToString)
+            arrSessionEvent.Add("Удалённое отключение" & "#-#" & SessionSwitchReason.RemoteDisconnect.ToString)
+            ComboBoxSetting.AddDataToComboBox(cboSessionEvents, arrSessionEvent)
+        Catch
+        End Try
+        StringsToEventList(TaskSettings.SessionEvents, livSessionEvents)
+        cbiSessionEventAutoMonitor.Checked = IsAutoMonitorSet(Program.SessionEventArgument)
+        livSessionEvents_SelectedIndexChanged(Nothing, Nothing)
+        OkButton.Enabled = True
+        ' Set last, so loading the rows does not save them back half-way.
+        IsAutoMonitorEnabled = True
+    End Sub
+
+    Private Sub SaveSessionEvents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles livSessionEvents.ItemChecked
+        If IsAutoMonitorEnabled Then
+            TaskSettings.SessionEvents = EventListToStrings(livSessionEvents)
+        End If
+    End Sub
+
+    Private Sub btiAddCustomEvent_Click(sender As Object, e As EventArgs) Handles btiAddCustomEvent.Click
+        ' The hidden Event Tag and Action Type Tag columns hold the names that the handler matches.
+        Dim item As New ListViewItem(New String() {cboSessionEvents.Text, cboActionType.Text, cboSessionEvents.SelectedValue.ToString, cboActionType.SelectedValue.ToString})
+        item.Checked = True
+        livSessionEvents.Items.Add(item)
+        SaveSessionEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub btiAddLockTurnOffMonitor_Click(sender As Object, e As EventArgs) Handles btiAddLockTurnOffMonitor.Click
+        cboSessionEvents.SelectedValue = SessionSwitchReason.SessionLock.ToString
+        cboActionType.SelectedValue = PublicEnum.EnumActionType.TurnOffMonitor.ToString
+        btiAddCustomEvent_Click(Nothing, Nothing)
+    End Sub
+
+    Private Sub btiRemoveSelectedEvent_Click(sender As Object, e As EventArgs) Handles btiRemoveSelectedEvent.Click
+        For Each item As ListViewItem In livSessionEvents.SelectedItems
+            livSessionEvents.Items.Remove(item)
+        Next
+        SaveSessionEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub btiRemoveAllEvents_Click(sender As Object, e As EventArgs) Handles btiRemoveAllEvents.Click
+        livSessionEvents.Items.Clear()
+        SaveSessionEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub livSessionEvents_SelectedIndexChanged(sender As Object, e As EventArgs) Handles livSessionEvents.SelectedIndexChanged
+        btiRemoveSelectedEvent.Enabled = livSessionEvents.SelectedItems.Count > 0
+    End Sub
+
+    Private Sub cbiSessionEventAutoMonitor_CheckedChanged(sender As Object, e As EventArgs) Handles cbiSessionEventAutoMonitor.CheckedChanged
+        SetAutoMonitor(Program.SessionEventArgument, cbiSessionEventAutoMonitor.Checked)
+    End Sub
+
+    Public Sub SessionEventStartMonitor()
+        AddHandler SystemEvents.SessionSwitch, AddressOf OnSessionSwitch
+        lbiSessionEventStatus.Text = "Отслеживание"
+        SetRunningState(False)
+    End Sub
+
+    Public Sub SessionEventStopMonitor()
+        RemoveHandler SystemEvents.SessionSwitch, AddressOf OnSessionSwitch
+        lbiSessionEventStatus.Text = "Не задано"
+        SetRunningState(True)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action of each ticked row whose event is the one that came.
+    ''' </summary>
+    Private Sub OnSessionSwitch(sender As Object, e As SessionSwitchEventArgs)
+        For Each item As ListViewItem In livSessionEvents.Items
+            If item.Checked AndAlso item.SubItems(2).Text = e.Reason.ToString Then
+                SelectedTaskName = item.SubItems(3).Text
+                ExecuteAction()
+            End If
+        Next
+    End Sub
+
+#End Region
+
+#Region "USB Events"
+
+    Private Sub LoadUsbSettings()
+        Try
+            Dim arrUSBDevice As New ArrayList()
+            For Each disk As ManagementObject In New ManagementObjectSearcher("SELECT * FROM Win32_DiskDrive WHERE InterfaceType='USB'").Get()
+                arrUSBDevice.Add(disk("Model") & " (" & disk("SerialNumber") & ")" & "#-#" & disk("SerialNumber"))
+            Next
+            ComboBoxSetting.AddDataToComboBox(cboUSBDevices, arrUSBDevice)
+            Dim arrPlugInOut As New ArrayList()
+            arrPlugInOut.Add("Подключение" & "#-#" & "PlugIn")
+            arrPlugInOut.Add("Отключение" & "#-#" & "PlugOut")
+            ComboBoxSetting.AddDataToComboBox(cboPlugInOut, arrPlugInOut)
+        Catch
+        End Try
+        StringsToEventList(TaskSettings.UsbEvents, livUSBEvent)
+        cbiUSBEventAutoMonitor.Checked = IsAutoMonitorSet(Program.UsbEventArgument)
+        livUSBEvent_SelectedIndexChanged(Nothing, Nothing)
+        OkButton.Enabled = True
+        ' Set last, so loading the rows does not save them back half-way.
+        IsUsbMonitoring = True
+    End Sub
+
+    Private Sub SaveUsbEvents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles livUSBEvent.ItemChecked
+        If IsUsbMonitoring Then
+            TaskSettings.UsbEvents = EventListToStrings(livUSBEvent)
+        End If
+    End Sub
+
+    Private Sub btiAddUSBEvent_Click(sender As Object, e As EventArgs) Handles btiAddUSBEvent.Click
+        ' With no USB drive plugged in there is nothing to add.
+        If cboUSBDevices.SelectedValue Is Nothing Then Exit Sub
+        ' The hidden Action Type Tag and Plug in out Tag columns hold the names that the handler matches.
+        Dim item As New ListViewItem(New String() {cboUSBDevices.Text, cboUSBDevices.SelectedValue.ToString, cboPlugInOut.Text, cboActionType.Text, cboActionType.SelectedValue.ToString, cboPlugInOut.SelectedValue.ToString})
+        item.Checked = True
+        livUSBEvent.Items.Add(item)
+        SaveUsbEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub btiUSBRemove_Click(sender As Object, e As EventArgs) Handles btiUSBRemove.Click
+        For Each item As ListViewItem In livUSBEvent.SelectedItems
+            livUSBEvent.Items.Remove(item)
+        Next
+        SaveUsbEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub btiUSBRemoveAll_Click(sender As Object, e As EventArgs) Handles btiUSBRemoveAll.Click
+        livUSBEvent.Items.Clear()
+        SaveUsbEvents(Nothing, Nothing)
+    End Sub
+
+    Private Sub livUSBEvent_SelectedIndexChanged(sender As Object, e As EventArgs) Handles livUSBEvent.SelectedIndexChanged
+        btiUSBRemove.Enabled = livUSBEvent.SelectedItems.Count > 0
+    End Sub
+
+    Private Sub cbiUSBEventAutoMonitor_CheckedChanged(sender As Object, e As EventArgs) Handles cbiUSBEventAutoMonitor.CheckedChanged
+        SetAutoMonitor(Program.UsbEventArgument, cbiUSBEventAutoMonitor.Checked)
+    End Sub
+
+    Public Sub UsbEventStartMonitor()
+        UsbInsertWatcher = New ManagementEventWatcher("SELECT * FROM __InstanceCreationEvent WITHIN 2 WHERE TargetInstance ISA 'Win32_DiskDrive'")
+        UsbRemovalWatcher = New ManagementEventWatcher("SELECT * FROM __InstanceDeletionEvent WITHIN 2 WHERE TargetInstance ISA 'Win32_DiskDrive'")
+        UsbInsertWatcher.Start()
+        UsbRemovalWatcher.Start()
+        lbiUSBEventStatus.Text = "Отслеживание"
+        SetRunningState(False)
+    End Sub
+
+    Public Sub UsbEventStopMonitor()
+        UsbInsertWatcher.Stop()
+        UsbInsertWatcher.Dispose()
+        UsbInsertWatcher = Nothing
+        UsbRemovalWatcher.Stop()
+        UsbRemovalWatcher.Dispose()
+        UsbRemovalWatcher = Nothing
+        lbiUSBEventStatus.Text = "Не задано"
+        SetRunningState(True)
+    End Sub
+
+    ''' <summary>
+    ''' Comes on the watcher's thread, so the rules run through Invoke on the form's thread.
+    ''' </summary>
+    Private Sub OnUsbEventArrived(sender As Object, e As EventArrivedEventArgs) Handles UsbInsertWatcher.EventArrived, UsbRemovalWatcher.EventArrived
+        Dim disk As ManagementBaseObject = CType(e.NewEvent("TargetInstance"), ManagementBaseObject)
+        Dim plugWay As String = If(sender Is UsbInsertWatcher, "PlugIn", "PlugOut")
+        Me.Invoke(New Action(Of String, String)(AddressOf RunUsbEvents), CStr(disk("SerialNumber")), plugWay)
+    End Sub
+
+    Private Sub RunUsbEvents(ByVal serialNumber As String, ByVal plugWay As String)
+        For Each item As ListViewItem In livUSBEvent.Items
+            If item.Checked AndAlso item.SubItems(1).Text = serialNumber AndAlso item.SubItems(5).Text = plugWay Then
+                SelectedTaskName = item.SubItems(4).Text
+                ExecuteAction()
+            End If
+        Next
     End Sub
 
 #End Region

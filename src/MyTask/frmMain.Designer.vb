@@ -43,10 +43,10 @@ Partial Class frmMain
         Me.btiRemoveAllEvents = New DevComponents.DotNetBar.ButtonItem
         Me.Panel9 = New System.Windows.Forms.Panel
         Me.livSessionEvents = New System.Windows.Forms.ListView
-        Me.ColumnHeader_3 = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeader_4 = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeader_5 = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeader_6 = New System.Windows.Forms.ColumnHeader
+        Me.EventListColumn = New System.Windows.Forms.ColumnHeader
+        Me.ActionTypeColumn = New System.Windows.Forms.ColumnHeader
+        Me.EventTagColumn = New System.Windows.Forms.ColumnHeader
+        Me.ActionTypeTagColumn = New System.Windows.Forms.ColumnHeader
         Me.PictureBox6 = New System.Windows.Forms.PictureBox
         Me.cboSessionEvents = New System.Windows.Forms.ComboBox
         Me.stiSessionEvents = New DevComponents.DotNetBar.SuperTabItem
@@ -141,7 +141,7 @@ Partial Class frmMain
         Me.livPrograms = New System.Windows.Forms.ListView
         Me.ColumnHeaderFirst = New System.Windows.Forms.ColumnHeader
         Me.ColumnHeaderSecond = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeader_2 = New System.Windows.Forms.ColumnHeader
+        Me.StatusColumn = New System.Windows.Forms.ColumnHeader
         Me.IconImageList = New System.Windows.Forms.ImageList(Me._components)
         Me.chkProcessUsageLastInput = New System.Windows.Forms.CheckBox
         Me.PictureBox2 = New System.Windows.Forms.PictureBox
@@ -704,7 +704,7 @@ Partial Class frmMain
         'livSessionEvents
         '
         Me.livSessionEvents.CheckBoxes = True
-        Me.livSessionEvents.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader_3, Me.ColumnHeader_4, Me.ColumnHeader_5, Me.ColumnHeader_6})
+        Me.livSessionEvents.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.EventListColumn, Me.ActionTypeColumn, Me.EventTagColumn, Me.ActionTypeTagColumn})
         Me.livSessionEvents.Dock = System.Windows.Forms.DockStyle.Fill
         Me.livSessionEvents.FullRowSelect = True
         Me.livSessionEvents.Location = New System.Drawing.Point(0, 0)
@@ -714,25 +714,25 @@ Partial Class frmMain
         Me.livSessionEvents.UseCompatibleStateImageBehavior = False
         Me.livSessionEvents.View = System.Windows.Forms.View.Details
         '
-        'ColumnHeader_3
+        'EventListColumn
         '
-        Me.ColumnHeader_3.Text = "Event List"
-        Me.ColumnHeader_3.Width = 210
+        Me.EventListColumn.Text = "Event List"
+        Me.EventListColumn.Width = 210
         '
-        'ColumnHeader_4
+        'ActionTypeColumn
         '
-        Me.ColumnHeader_4.Text = "Action Type"
-        Me.ColumnHeader_4.Width = 170
+        Me.ActionTypeColumn.Text = "Action Type"
+        Me.ActionTypeColumn.Width = 170
         '
-        'ColumnHeader_5
+        'EventTagColumn
         '
-        Me.ColumnHeader_5.Text = "Event Tag"
-        Me.ColumnHeader_5.Width = 0
+        Me.EventTagColumn.Text = "Event Tag"
+        Me.EventTagColumn.Width = 0
         '
-        'ColumnHeader_6
+        'ActionTypeTagColumn
         '
-        Me.ColumnHeader_6.Text = "Action Type Tag"
-        Me.ColumnHeader_6.Width = 0
+        Me.ActionTypeTagColumn.Text = "Action Type Tag"
+        Me.ActionTypeTagColumn.Width = 0
         '
         'PictureBox6
         '
@@ -1647,7 +1647,7 @@ Partial Class frmMain
         '
         'livPrograms
         '
-        Me.livPrograms.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderFirst, Me.ColumnHeaderSecond, Me.ColumnHeader_2})
+        Me.livPrograms.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderFirst, Me.ColumnHeaderSecond, Me.StatusColumn})
         Me.livPrograms.FullRowSelect = True
         Me.livPrograms.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
         Me.livPrograms.HideSelection = False
@@ -1670,10 +1670,10 @@ Partial Class frmMain
         Me.ColumnHeaderSecond.Text = "ID"
         Me.ColumnHeaderSecond.Width = 0
         '
-        'ColumnHeader_2
+        'StatusColumn
         '
-        Me.ColumnHeader_2.Text = "Status"
-        Me.ColumnHeader_2.Width = 80
+        Me.StatusColumn.Text = "Status"
+        Me.StatusColumn.Width = 80
         '
         'IconImageList
         '

@@ -101,10 +101,10 @@ Partial Public Class frmMain
     Private IsInitialized As Boolean
     Private IsMonitoringEnabled As Boolean
     Private SelectedTaskName As String
-    Private ReminderSeconds As Integer
+    Private ReminderSeconds As Integer = 5
     Private RestIntervalMinutes As Integer
-    Private RunningFilePath As String
-    Private RunningParameters As String
+    Private RunningFilePath As String = "yyyy-MM-dd"
+    Private RunningParameters As String = "HH:mm"
     ''' <summary>
     ''' The Global qualifier resolves the name from the root namespace, so a type or namespace
     ''' called TaskScheduler inside MyTask cannot capture it.

@@ -21,7 +21,7 @@ Module TaskSettings
     ''' "Company" gives Software\Company\Tool\Monitor, and text after a second hyphen is dropped.
     ''' The title must contain a hyphen, or indexing part 1 throws while the module initializes.
     ''' </summary>
-    Private RegistryKeyPath As String = "Software\" & Trim((AppInfoHolder.AppInfo.Info.CompanyName)) & "\" & Trim(AppInfoHolder.AppInfo.Info.Title.ToString.Split("-"c)(0)) & "\" & Trim(AppInfoHolder.AppInfo.Info.Title.ToString.Split("-"c)(1))
+    Private RegistryKeyPath As String = "Software\" & Trim((My.Application.Info.CompanyName)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(0)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(1))
 
 #End Region
 
