@@ -5,6 +5,7 @@
 Module Helpers
 
     Private ReadOnly OpenedForms As New List(Of frmMain)
+    Private ReadOnly AnswerTimers As New List(Of Timer)
 
     Public ReadOnly Property LaunchLogPath As String
         Get
@@ -38,6 +39,8 @@ Module Helpers
             form.Dispose()
         Next
         OpenedForms.Clear()
+        AnswerTimers.ForEach(Sub(answerTimer) answerTimer.Dispose())
+        AnswerTimers.Clear()
         Pump(0.1)
     End Sub
 
@@ -66,12 +69,19 @@ Module Helpers
         If Not condition Then Throw New Exception(message)
     End Sub
 
+    ''' <summary>
+    ''' A private field of the form; a WithEvents one is kept in a field named with a leading "_".
+    ''' </summary>
+    Private Function FormField(name As String) As FieldInfo
+        Return If(GetType(frmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic), GetType(frmMain).GetField("_" & name, BindingFlags.Instance Or BindingFlags.NonPublic))
+    End Function
+
     Public Function GetMember(form As frmMain, name As String) As Object
-        Return GetType(frmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+        Return FormField(name).GetValue(form)
     End Function
 
     Public Sub SetMember(form As frmMain, name As String, value As Object)
-        GetType(frmMain).GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(form, value)
+        FormField(name).SetValue(form, value)
     End Sub
 
     Public Function CallMember(form As frmMain, name As String, ParamArray args() As Object) As Object
@@ -96,6 +106,7 @@ Module Helpers
                                          Next
                                      End Sub
         answerTimer.Start()
+        AnswerTimers.Add(answerTimer)
         Return texts
     End Function
 
