@@ -217,7 +217,8 @@ Partial Public Class frmMain
         Me.TrayIcon.Text = Me.Text
 
         Me.TrayIcon.Visible = True
-        Me.ShowInTaskbar = False
+        ' A hidden window has no taskbar button, so ShowInTaskbar stays as it is: Mono recreates
+        ' the window for it, and a minimised one then waits for a window manager to map it.
         Me.Hide()
     End Sub
 

@@ -3,7 +3,6 @@
 ' <name>.job in one task folder, a "Tasks" folder under the user's local application data.
 ' Only the members that MyTask calls are given.
 <Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("W7MPCL")>
-<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("TaskSchedulerManager")>
 
 Namespace TaskScheduler
 
