@@ -17,6 +17,9 @@ typedef struct {
 /* One connection for the life of the process: opening a new one on every call resets X's idle timer. */
 static Display *display;
 static XScreenSaverInfo *info;
+/* The two clocks drift a few ms apart from call to call; a move smaller than this is not new input. */
+#define JITTER_MS 50
+static uint32_t last_input;
 
 int GetLastInputInfo(LASTINPUTINFO *plii)
 {
@@ -34,6 +37,9 @@ int GetLastInputInfo(LASTINPUTINFO *plii)
     if (!XScreenSaverQueryInfo(display, DefaultRootWindow(display), info))
         return 0;
     clock_gettime(CLOCK_MONOTONIC_COARSE, &now);
-    plii->dwTime = (uint32_t)((uint64_t)now.tv_sec * 1000 + now.tv_nsec / 1000000 - info->idle);
+    uint32_t input = (uint32_t)((uint64_t)now.tv_sec * 1000 + now.tv_nsec / 1000000 - info->idle);
+    if ((int32_t)(input - last_input) > JITTER_MS || (int32_t)(last_input - input) > JITTER_MS)
+        last_input = input;
+    plii->dwTime = last_input;
     return 1;
 }
