@@ -6,4 +6,5 @@ cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q
 out=tests/bin/Debug/net48
 cp "$out/tskill.exe" /tskill.exe
-HOME=$(mktemp -d) MONO_IOMAP=all xvfb-run -a -s "-screen 0 1024x768x24" mono "$out/MyTask.Tests.exe" "$@"
+# A form that hangs ends the run instead of holding it.
+HOME=$(mktemp -d) MONO_IOMAP=all timeout 1800 xvfb-run -a -s "-screen 0 1024x768x24" mono "$out/MyTask.Tests.exe" "$@"
