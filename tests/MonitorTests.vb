@@ -241,4 +241,21 @@ Module MonitorTests
         form.OkButton.PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Around the monitors: the kill-process list, and closing while a monitor runs.
+    ''' </summary>
+    Public Sub KillListAndCloseWhileMonitoring()
+        Dim form As frmMain = OpenForm()
+        CallMember(form, "LoadProcessList", form.CBProcessList, EventArgs.Empty)
+        Check(form.CBProcessList.Items.Contains(Process.GetCurrentProcess().ProcessName), "the kill list holds the running processes")
+        form.CBProcessList.SelectedIndex = 0
+        Check(form.txtKillProcess.Text = CStr(form.CBProcessList.Items(0)), "the choice goes to the text box")
+        SelectTab(form, "stiCPUUsage")
+        form.OkButton.PerformClick()
+        Dim boxes As List(Of String) = AnswerMessageBoxes(DialogResult.No)
+        form.Close()
+        Check(boxes.Count = 1 AndAlso IsRunning(form) AndAlso Not form.IsDisposed, "closing asks first and No keeps it running")
+        form.OkButton.PerformClick()
+    End Sub
+
 End Module
