@@ -80,10 +80,6 @@ Module Helpers
         Return FormField(name).GetValue(form)
     End Function
 
-    Public Sub SetMember(form As frmMain, name As String, value As Object)
-        FormField(name).SetValue(form, value)
-    End Sub
-
     Public Function CallMember(form As frmMain, name As String, ParamArray args() As Object) As Object
         Return GetType(frmMain).GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(form, args)
     End Function
