@@ -46,10 +46,23 @@ Module MonitorTests
     ' A copy of sleep under a name of its own, so that tskill ends no other process.
     Private ReadOnly SleeperName As String = "mtsleep" & Process.GetCurrentProcess().Id
 
-    Private Function StartSleeper() As Process
+    Private Function SleeperPath() As String
         Dim copy As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), SleeperName)
         If Not File.Exists(copy) Then File.Copy("/bin/sleep", copy)
-        Return Process.Start(copy, "300")
+        Return copy
+    End Function
+
+    Private Function StartSleeper() As Process
+        Return Process.Start(SleeperPath(), "300")
+    End Function
+
+    ''' <summary>
+    ''' The sleeper started through sh, which ends at once: the pid of a process that is not the test
+    ''' run's child, as a process that MyTask watches is not MyTask's.
+    ''' </summary>
+    Private Function StartOrphanSleeper() As Integer
+        Dim shell As New ProcessStartInfo("sh", "-c ""$0 300 >/dev/null & echo $!"" " & SleeperPath()) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Return CInt(Process.Start(shell).StandardOutput.ReadLine())
     End Function
 
     Private Sub OpenProcessTab(form As frmMain)
@@ -112,30 +125,29 @@ Module MonitorTests
         form.cboActionType.SelectedValue = "Shutdown"
         OpenProcessTab(form)
         For Each ticked In {True, False}
-            Dim sleeper As Process = StartSleeper()
+            Dim sleeper As Integer = StartOrphanSleeper()
             Try
                 File.Delete(LaunchLogPath)
                 CallMember(form, "PBProcessUsageRefresh_Click", Nothing, EventArgs.Empty)
-                Dim row As ListViewItem = SelectProcessRow(form, sleeper.Id)
+                Dim row As ListViewItem = SelectProcessRow(form, sleeper)
                 Check(row.Text = SleeperName AndAlso row.SubItems(2).Text = "", "row: " & row.Text & " / " & row.SubItems(2).Text)
                 Dim usage = form.lbiProcessUsageProcessorTime
                 Check(WaitFor(Function() usage.Text Like SleeperName & " использует ЦП: #*%", 5), "usage: " & usage.Text)
                 form.chkProcessUsageStartProcessExit.Checked = ticked
                 form.OkButton.PerformClick()
                 Check(IsRunning(form) AndAlso row.SubItems(2).Text = "Отслеживание", "monitoring shows in the row")
-                sleeper.Kill()
-                sleeper.WaitForExit() ' reaps it, as the system does for a process that is not ours
+                Process.Start("kill", sleeper.ToString).WaitForExit()
                 Check(WaitFor(Function() Not IsRunning(form), 10), "the exit stops monitoring (ticked: " & ticked & ")")
                 If ticked Then
                     Check(WaitForLaunchLog(1).SequenceEqual({"Shutdown"}), "log: " & String.Join("|", WaitForLaunchLog(1)))
                 Else
                     Pump(1.5)
                     Check(Not File.Exists(LaunchLogPath), "unticked, the exit ran the action")
-                    Check(form.livPrograms.Items.Count > 0 AndAlso Not form.livPrograms.Items.Cast(Of ListViewItem)().Any(Function(item) item.SubItems(1).Text = sleeper.Id.ToString),
+                    Check(form.livPrograms.Items.Count > 0 AndAlso Not form.livPrograms.Items.Cast(Of ListViewItem)().Any(Function(item) item.SubItems(1).Text = sleeper.ToString),
                           "the list is refreshed without the ended process")
                 End If
             Finally
-                If Not sleeper.HasExited Then sleeper.Kill()
+                Process.Start("sh", "-c ""kill " & sleeper & " 2>/dev/null""").WaitForExit()
             End Try
         Next
     End Sub

@@ -260,8 +260,9 @@ Partial Public Class frmMain
             ' is divided by the core count to get a share of the whole machine. For example, 200
             ' on 4 cores gives 50%.
             ProcessDurationSeconds = CInt(CInt(CpuUsageCounter.NextValue) / Environment.ProcessorCount)
-            ' Mono's counter reads 0 for a process that has exited; this throws for it instead.
-            Process.GetProcessById(CInt(livPrograms.SelectedItems.Item(0).SubItems(1).Text))
+            ' Mono's counter reads 0 for a process that has exited; this throws for it instead. A
+            ' process that is not Mono's child is still found until its HasExited has been read.
+            If Process.GetProcessById(CInt(livPrograms.SelectedItems.Item(0).SubItems(1).Text)).HasExited Then Throw New ArgumentException()
             lbiProcessUsageProcessorTime.Text = livPrograms.SelectedItems.Item(0).Text.Split("."c)(0) & " использует ЦП: " & ProcessDurationSeconds.ToString & "%"
             System.Windows.Forms.Application.DoEvents()
             IsInputMonitoring = False
