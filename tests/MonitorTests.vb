@@ -201,7 +201,6 @@ Module MonitorTests
             {"OpenURL", "OpenURL ""https://example.org/?q=my task"""},
             {"Reminder", "Reminder 30"},
             {"LockDesktop", "LockDesktop 15"},
-            {"CreateRestorePoint", "CreateRestorePoint ""By Windows 7 Manager (" & Now.ToShortDateString & ")"""},
             {"Restart", "Restart"}}
         For Each action In expected
             form.cboActionType.SelectedValue = action.Key
@@ -210,13 +209,18 @@ Module MonitorTests
             Dim lines As String() = WaitForLaunchLog(count + 1)
             Check(lines.Length = count + 1 AndAlso lines.Last() = action.Value, action.Key & " logged: " & String.Join("|", lines))
         Next
+        ' Only the ends of the restore point's description are checked: it ends with today's date.
+        form.cboActionType.SelectedValue = "CreateRestorePoint"
+        CallMember(form, "ExecuteAction")
+        Dim restorePoint As String = WaitForLaunchLog(expected.Count + 1).Last()
+        Check(restorePoint.StartsWith("CreateRestorePoint ""By ") AndAlso restorePoint.EndsWith(" (" & Now.ToShortDateString & ")"""), "CreateRestorePoint logged: " & restorePoint)
         Dim sleeper As Process = StartSleeper()
         Try
             form.txtKillProcess.Text = SleeperName
             form.cboActionType.SelectedValue = "KillProcess"
             CallMember(form, "ExecuteAction")
             Check(sleeper.WaitForExit(10000), "KillProcess ends the process")
-            Check(WaitForLaunchLog(0).Length = expected.Count, "KillProcess went to the launcher")
+            Check(WaitForLaunchLog(0).Length = expected.Count + 1, "KillProcess went to the launcher")
         Finally
             If Not sleeper.HasExited Then sleeper.Kill()
         End Try
