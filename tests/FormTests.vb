@@ -13,6 +13,10 @@ Module FormTests
             SelectTab(form, tabName)
             Check(strip.SelectedTab Is tabItem AndAlso CType(tabItem.AttachedControl, Control).Visible, tabName & " shows its page")
         Next
+        ' The CPU tab reads the total after the process tab has read a process's usage.
+        SelectTab(form, "stiProcessUsage")
+        Dim usage = form.lbiProcessUsageProcessorTime
+        Check(WaitFor(Function() usage.Text Like "* использует ЦП: #*%", 5), "process usage: " & usage.Text)
         SelectTab(form, "stiCPUUsage")
         Dim total = form.lbiCPUUsageTotal
         Check(WaitFor(Function() total.Text Like "Загрузка ЦП: #*%", 3), "CPU status: " & total.Text)

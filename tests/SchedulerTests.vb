@@ -25,13 +25,15 @@ Module SchedulerTests
         form.nudWeek.Value = 3
         form.OkButton.PerformClick()
         Check(JobText("Weekly").Contains("Trigger: weekly at 07:30, every 3 week(s), on Sunday, Tuesday"), "weekly task: " & JobText("Weekly"))
-        ' Days 2 and 31 of the month.
+        ' Days 2 and 31 of the month, muting through the launcher.
+        form.cboActionType.SelectedValue = "MuteMuteOff"
         form.txtTaskName.Text = "Monthly"
         form.radMonth.Checked = True
         form.clbMonthDay.SetItemChecked(1, True)
         form.clbMonthDay.SetItemChecked(30, True)
         form.OkButton.PerformClick()
         Check(JobText("Monthly").Contains("Trigger: monthly at 07:30, on day(s) 2, 31"), "monthly task: " & JobText("Monthly"))
+        Check(JobText("Monthly").Contains("Application: " & TaskSettings.LaunchTaskCommandPath & vbLf & "Parameters: MuteMuteOff" & vbLf), "mute task: " & JobText("Monthly"))
         Check(boxes.Count = 0, "no message: " & String.Join(" | ", boxes))
     End Sub
 

@@ -237,9 +237,9 @@ Module Module_Task
             rslt = GetLastInputInfo(LastIPutInfo)
 
             If rslt Then
-                ' dwTime is unsigned, so a value above Integer.MaxValue makes this conversion
-                ' throw OverflowException. The Catch below then turns that into a False result.
-                nLastTickCount = CType(LastIPutInfo.dwTime, Integer)
+                ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
+                ' same clock once it passes Integer.MaxValue after about 24.9 days.
+                nLastTickCount = BitConverter.ToInt32(BitConverter.GetBytes(LastIPutInfo.dwTime), 0)
                 ' Both values are millisecond tick counts since boot, so their difference is the
                 ' idle time in milliseconds.
                 dwIdleTime = nTickCount - nLastTickCount

@@ -246,7 +246,9 @@ Module Module_function
         Get
             Dim strValue As String() = Nothing
             Try
-                strValue = CType(Registry.CurrentUser.OpenSubKey(STRegLocation & "\" & Module_Main.SessionEventName).GetValue("SessionEventList"), String())
+                Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(STRegLocation & "\" & Module_Main.SessionEventName)
+                    strValue = CType(key.GetValue("SessionEventList"), String())
+                End Using
             Catch ex As Exception
 
             End Try
@@ -256,7 +258,9 @@ Module Module_function
             ' CreateSubKey creates any missing keys on the path. A failed write, including one
             ' with a Nothing value, is silently ignored.
             Try
-                Registry.CurrentUser.CreateSubKey(STRegLocation & "\" & Module_Main.SessionEventName).SetValue("SessionEventList", value, RegistryValueKind.MultiString)
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(STRegLocation & "\" & Module_Main.SessionEventName)
+                    key.SetValue("SessionEventList", value, RegistryValueKind.MultiString)
+                End Using
             Catch ex As Exception
 
             End Try
@@ -269,7 +273,9 @@ Module Module_function
         Get
             Dim strValue As String() = Nothing
             Try
-                strValue = CType(Registry.CurrentUser.OpenSubKey(STRegLocation & "\" & Module_Main.USBEventName).GetValue("USBEventList"), String())
+                Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(STRegLocation & "\" & Module_Main.USBEventName)
+                    strValue = CType(key.GetValue("USBEventList"), String())
+                End Using
             Catch ex As Exception
 
             End Try
@@ -277,7 +283,9 @@ Module Module_function
         End Get
         Set(ByVal value As String())
             Try
-                Registry.CurrentUser.CreateSubKey(STRegLocation & "\" & Module_Main.USBEventName).SetValue("USBEventList", value, RegistryValueKind.MultiString)
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(STRegLocation & "\" & Module_Main.USBEventName)
+                    key.SetValue("USBEventList", value, RegistryValueKind.MultiString)
+                End Using
             Catch ex As Exception
 
             End Try
@@ -311,9 +319,9 @@ Module Module_function
             ' If the call fails, idleTicks stays 0 and the function reports input.
             Dim vBoolean As Boolean = GetLastInputInfo(vLASTINPUTINFO)
             If vBoolean Then
-                ' With integer checks on, a dwTime above Int32.MaxValue makes CInt throw. The
-                ' Catch then makes the result False.
-                plii = CInt(vLASTINPUTINFO.dwTime)
+                ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
+                ' same clock once it passes Int32.MaxValue after about 24.9 days.
+                plii = BitConverter.ToInt32(BitConverter.GetBytes(vLASTINPUTINFO.dwTime), 0)
                 ' Both tick values come from the same millisecond counter since boot, so the
                 ' difference is the idle time in milliseconds.
                 idleTicks = systemTicks - plii

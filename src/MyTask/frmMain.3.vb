@@ -364,7 +364,7 @@ Partial Public Class frmMain
             Case PublicEnum.EnumActionType.OpenURL.ToString
                 CurrentTask.ApplicationName = TaskSettings.LaunchTaskCommandPath
                 CurrentTask.Parameters = cboActionType.SelectedValue.ToString & " " & txtURL.Text
-            Case PublicEnum.EnumActionType.TurnOffMonitor.ToString, PublicEnum.EnumActionType.LaunchScreenSaver.ToString
+            Case PublicEnum.EnumActionType.TurnOffMonitor.ToString, PublicEnum.EnumActionType.LaunchScreenSaver.ToString, PublicEnum.EnumActionType.MuteMuteOff.ToString
                 CurrentTask.ApplicationName = TaskSettings.LaunchTaskCommandPath
                 CurrentTask.Parameters = cboActionType.SelectedValue.ToString
             Case PublicEnum.EnumActionType.CreateRestorePoint.ToString
@@ -420,6 +420,7 @@ Partial Public Class frmMain
             Return True
         Catch ex As System.Exception
             MessageBox.Show(ex.Message)
+            CurrentTask.Close()
             TaskSchedulerService.DeleteTask(txtTaskName.Text)
             Return False
         End Try
@@ -460,6 +461,12 @@ Partial Public Class frmMain
         ' let another tick start inside this one. It is started again at the end, even after the
         ' action has run.
         CpuUsageTimer.Enabled = False
+        ' The process tab leaves its counter here. Mono's NextValue compares each sample with the
+        ' counter's last one, which is of another type, so this tab takes a new counter.
+        If CpuUsageCounter.CategoryName <> "Processor" Then
+            CpuUsageCounter.Dispose()
+            CpuUsageCounter = New System.Diagnostics.PerformanceCounter
+        End If
         CpuUsageCounter.CategoryName = "Processor"
         CpuUsageCounter.CounterName = "% Processor Time"
         CpuUsageCounter.InstanceName = "_Total"

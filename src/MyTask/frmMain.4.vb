@@ -327,6 +327,7 @@ Partial Public Class frmMain
                 ' button and the stopped timer as they were.
                 Dim pID As Integer = livPrograms.SelectedItems(0).SubItems(1).Text
                 Dim p As Process = Process.GetProcessById(pID)
+                CpuUsageCounter.Dispose()
                 ' Windows names the counter instance by process name; Mono names it by process ID.
                 CpuUsageCounter = New System.Diagnostics.PerformanceCounter("Process", "% Processor Time", If(Type.GetType("Mono.Runtime") Is Nothing, p.ProcessName, pID.ToString), True)
                 OkButton.Enabled = True
@@ -340,6 +341,7 @@ Partial Public Class frmMain
 
     Private Sub PBProcessUsageRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBProcessUsageRefresh.Click
         livPrograms.Items.Clear()
+        IconImageList.Images.Clear()
         RefreshProcessList()
     End Sub
 
@@ -423,7 +425,8 @@ Partial Public Class frmMain
             InputInfo.Size = Marshal.SizeOf(InputInfo)
             Dim executed = TaskSettings.GetLastInputInfo(InputInfo)
             If Not executed Then Return 0
-            LastInputTicks = Environment.TickCount - InputInfo.IdleTime
+            ' IdleTime's 32 bits are read as a signed value, as Environment.TickCount gives them.
+            LastInputTicks = Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.IdleTime), 0)
             Return LastInputTicks
         Catch
         End Try
@@ -490,9 +493,9 @@ Partial Public Class frmMain
 
     Private Sub TimerFive_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerFive.Tick
         TimerFive.Dispose()
-        ' The adapter name is used as the counter instance. With several connected adapters, the
-        ' last one WMI returns is used.
-        PendingStatusText = GetConnectedAdapterName() 'Получить имя активного сетевого подключения
+        ' The adapter name is used as the counter instance, which writes "(", ")", "#", "/" and
+        ' "\" as "[", "]" and "_". With several connected adapters, the last one WMI returns is used.
+        PendingStatusText = GetConnectedAdapterName().Replace("(", "[").Replace(")", "]").Replace("#", "_").Replace("/", "_").Replace("\", "_") 'Получить имя активного сетевого подключения
         If PendingStatusText <> "" Then
             Try
                 ProcessTimeCounter = New System.Diagnostics.PerformanceCounter("Network Interface", "Bytes Received/sec", PendingStatusText)
@@ -502,6 +505,7 @@ Partial Public Class frmMain
                 ElapsedKernelTime = NetworkTrafficCounter.NextSample.RawValue
                 NetworkTrafficTimer.Enabled = True
             Catch
+                ProcessTimeCounter = Nothing
             End Try
         End If
         OkButton.Enabled = True
@@ -527,6 +531,9 @@ Partial Public Class frmMain
 
     Private Sub NetworkTrafficTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NetworkTrafficTimer.Tick
         NetworkTrafficTimer.Enabled = False
+        ' Without a connected adapter whose counters could be read there is nothing to measure, and
+        ' the timer stays off.
+        If ProcessTimeCounter Is Nothing Then Exit Sub
         ' The raw value of a Bytes/sec counter is a running byte total. The difference from the
         ' previous sample is the bytes moved since the last tick.
         CurrentKernelTime = ProcessTimeCounter.NextSample.RawValue

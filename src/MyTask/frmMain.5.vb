@@ -60,6 +60,7 @@ Partial Public Class frmMain
             myprocess.StartInfo.FileName = Application.StartupPath & "\TaskSchedulerManager.exe"
             myprocess.Start()
             myprocess.WaitForExit()
+            myprocess.Dispose()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

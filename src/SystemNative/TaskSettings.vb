@@ -278,7 +278,9 @@ Module TaskSettings
         Get
             Dim _returnString() As String = Nothing
             Try
-                _returnString = CType(Registry.CurrentUser.OpenSubKey(RegistryKeyPath & "\" & "SessionEvent").GetValue("SessionEventList"), String())
+                Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryKeyPath & "\" & "SessionEvent")
+                    _returnString = CType(key.GetValue("SessionEventList"), String())
+                End Using
             Catch
             End Try
             Return _returnString
@@ -288,7 +290,9 @@ Module TaskSettings
             ' nothing is written, including the ArgumentNullException from a Nothing array.
             Try
 
-                Registry.CurrentUser.CreateSubKey(RegistryKeyPath & "\" & "SessionEvent").SetValue("SessionEventList", value, RegistryValueKind.MultiString)
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(RegistryKeyPath & "\" & "SessionEvent")
+                    key.SetValue("SessionEventList", value, RegistryValueKind.MultiString)
+                End Using
 
             Catch
             End Try
@@ -307,7 +311,9 @@ Module TaskSettings
         Get
             Dim _returnString() As String = Nothing
             Try
-                _returnString = CType(Registry.CurrentUser.OpenSubKey(RegistryKeyPath & "\" & "USBEvent").GetValue("USBEventList"), String())
+                Using key As RegistryKey = Registry.CurrentUser.OpenSubKey(RegistryKeyPath & "\" & "USBEvent")
+                    _returnString = CType(key.GetValue("USBEventList"), String())
+                End Using
             Catch
             End Try
             Return _returnString
@@ -315,7 +321,9 @@ Module TaskSettings
         Set(value As String())
             Try
 
-                Registry.CurrentUser.CreateSubKey(RegistryKeyPath & "\" & "USBEvent").SetValue("USBEventList", value, RegistryValueKind.MultiString)
+                Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(RegistryKeyPath & "\" & "USBEvent")
+                    key.SetValue("USBEventList", value, RegistryValueKind.MultiString)
+                End Using
 
             Catch
             End Try
@@ -352,7 +360,9 @@ Module TaskSettings
             If GetLastInputInfo(info) Then
                 ' The field is used as the tick count of the last input, so the difference from
                 ' now is the time since that input in milliseconds.
-                lastInputTick = CType(info.IdleTime, Integer)
+                ' Its 32 bits are read as a signed value, as Environment.TickCount gives the same
+                ' clock once it passes Integer.MaxValue after about 24.9 days.
+                lastInputTick = BitConverter.ToInt32(BitConverter.GetBytes(info.IdleTime), 0)
                 elapsed = (tickCount - lastInputTick)
             End If
 
