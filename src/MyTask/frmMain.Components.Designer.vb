@@ -2,12 +2,17 @@ Namespace MyTask
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Windows Forms timers tick on the UI thread through the message loop, so their handlers may
+    ''' update bars and labels directly. A handler that blocks also holds up every other timer and
+    ''' the whole window, and no timer ticks while that thread is busy.
+    ''' </summary>
     Friend WithEvents CpuUsageTimer As System.Windows.Forms.Timer
-    Friend WithEvents TimerTwo As System.Windows.Forms.Timer
+    Friend WithEvents InitProcessUsageTimer As System.Windows.Forms.Timer
     Friend WithEvents IconImageList As System.Windows.Forms.ImageList
     Friend WithEvents ProcessUsageTimer As System.Windows.Forms.Timer
     Friend WithEvents MonitorInputTimer As System.Windows.Forms.Timer
-    Friend WithEvents TimerFive As System.Windows.Forms.Timer
+    Friend WithEvents NetworkTrafficStartupTimer As System.Windows.Forms.Timer
     Friend WithEvents NetworkTrafficTimer As System.Windows.Forms.Timer
     Friend WithEvents TakeRestTimer As System.Windows.Forms.Timer
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
@@ -15,6 +20,10 @@ Partial Class frmMain
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents TSMIExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportFileDialog As System.Windows.Forms.OpenFileDialog
+    ''' <summary>
+    ''' A NotifyIcon stays in the notification area until it is hidden or disposed. If the process
+    ''' ends while it is still visible, the icon remains until the pointer passes over it.
+    ''' </summary>
     Friend WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
@@ -64,8 +73,8 @@ Partial Class frmMain
     Friend WithEvents NUDProcessThreshold As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents livPrograms As System.Windows.Forms.ListView
-    Friend WithEvents ColumnHeaderFirst As System.Windows.Forms.ColumnHeader
-    Friend WithEvents ColumnHeaderSecond As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ProgramNameColumn As System.Windows.Forms.ColumnHeader
+    Friend WithEvents IdColumn As System.Windows.Forms.ColumnHeader
     Friend WithEvents chkProcessUsageLastInput As System.Windows.Forms.CheckBox
     Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel2 As System.Windows.Forms.Panel

@@ -61,12 +61,12 @@ Partial Class frmMain
         Me.btiUSBRemoveAll = New DevComponents.DotNetBar.ButtonItem
         Me.Panel12 = New System.Windows.Forms.Panel
         Me.livUSBEvent = New System.Windows.Forms.ListView
-        Me.UsbEventColumn7 = New System.Windows.Forms.ColumnHeader
-        Me.UsbEventColumn8 = New System.Windows.Forms.ColumnHeader
-        Me.UsbEventColumn11 = New System.Windows.Forms.ColumnHeader
-        Me.UsbEventColumn10 = New System.Windows.Forms.ColumnHeader
-        Me.UsbEventColumn9 = New System.Windows.Forms.ColumnHeader
-        Me.UsbEventColumn12 = New System.Windows.Forms.ColumnHeader
+        Me.UsbDeviceColumn = New System.Windows.Forms.ColumnHeader
+        Me.UsbDeviceSerialColumn = New System.Windows.Forms.ColumnHeader
+        Me.UsbPluginOutColumn = New System.Windows.Forms.ColumnHeader
+        Me.ActionColumn = New System.Windows.Forms.ColumnHeader
+        Me.UsbActionTagColumn = New System.Windows.Forms.ColumnHeader
+        Me.UsbPluginOutTagColumn = New System.Windows.Forms.ColumnHeader
         Me.Bar1 = New DevComponents.DotNetBar.Bar
         Me.lbiUSBEventStatus = New DevComponents.DotNetBar.LabelItem
         Me.cbiUSBEventAutoMonitor = New DevComponents.DotNetBar.CheckBoxItem
@@ -139,8 +139,8 @@ Partial Class frmMain
         Me.Label21 = New System.Windows.Forms.Label
         Me.PBProcessUsageRefresh = New System.Windows.Forms.PictureBox
         Me.livPrograms = New System.Windows.Forms.ListView
-        Me.ColumnHeaderFirst = New System.Windows.Forms.ColumnHeader
-        Me.ColumnHeaderSecond = New System.Windows.Forms.ColumnHeader
+        Me.ProgramNameColumn = New System.Windows.Forms.ColumnHeader
+        Me.IdColumn = New System.Windows.Forms.ColumnHeader
         Me.StatusColumn = New System.Windows.Forms.ColumnHeader
         Me.IconImageList = New System.Windows.Forms.ImageList(Me._components)
         Me.chkProcessUsageLastInput = New System.Windows.Forms.CheckBox
@@ -167,10 +167,10 @@ Partial Class frmMain
         Me.PictureBox1 = New System.Windows.Forms.PictureBox
         Me.stiCPUUsage = New DevComponents.DotNetBar.SuperTabItem
         Me.CpuUsageTimer = New System.Windows.Forms.Timer(Me._components)
-        Me.TimerTwo = New System.Windows.Forms.Timer(Me._components)
+        Me.InitProcessUsageTimer = New System.Windows.Forms.Timer(Me._components)
         Me.ProcessUsageTimer = New System.Windows.Forms.Timer(Me._components)
         Me.MonitorInputTimer = New System.Windows.Forms.Timer(Me._components)
-        Me.TimerFive = New System.Windows.Forms.Timer(Me._components)
+        Me.NetworkTrafficStartupTimer = New System.Windows.Forms.Timer(Me._components)
         Me.NetworkTrafficTimer = New System.Windows.Forms.Timer(Me._components)
         Me.TakeRestTimer = New System.Windows.Forms.Timer(Me._components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
@@ -876,7 +876,7 @@ Partial Class frmMain
         'livUSBEvent
         '
         Me.livUSBEvent.CheckBoxes = True
-        Me.livUSBEvent.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.UsbEventColumn7, Me.UsbEventColumn8, Me.UsbEventColumn11, Me.UsbEventColumn10, Me.UsbEventColumn9, Me.UsbEventColumn12})
+        Me.livUSBEvent.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.UsbDeviceColumn, Me.UsbDeviceSerialColumn, Me.UsbPluginOutColumn, Me.ActionColumn, Me.UsbActionTagColumn, Me.UsbPluginOutTagColumn})
         Me.livUSBEvent.Dock = System.Windows.Forms.DockStyle.Fill
         Me.livUSBEvent.FullRowSelect = True
         Me.livUSBEvent.Location = New System.Drawing.Point(0, 0)
@@ -886,35 +886,35 @@ Partial Class frmMain
         Me.livUSBEvent.UseCompatibleStateImageBehavior = False
         Me.livUSBEvent.View = System.Windows.Forms.View.Details
         '
-        'UsbEventColumn7
+        'UsbDeviceColumn
         '
-        Me.UsbEventColumn7.Text = "USB Device"
-        Me.UsbEventColumn7.Width = 190
+        Me.UsbDeviceColumn.Text = "USB Device"
+        Me.UsbDeviceColumn.Width = 190
         '
-        'UsbEventColumn8
+        'UsbDeviceSerialColumn
         '
-        Me.UsbEventColumn8.Text = "Serial Number"
-        Me.UsbEventColumn8.Width = 120
+        Me.UsbDeviceSerialColumn.Text = "Serial Number"
+        Me.UsbDeviceSerialColumn.Width = 120
         '
-        'UsbEventColumn11
+        'UsbPluginOutColumn
         '
-        Me.UsbEventColumn11.Text = "Plug way"
-        Me.UsbEventColumn11.Width = 90
+        Me.UsbPluginOutColumn.Text = "Plug way"
+        Me.UsbPluginOutColumn.Width = 90
         '
-        'UsbEventColumn10
+        'ActionColumn
         '
-        Me.UsbEventColumn10.Text = "Action"
-        Me.UsbEventColumn10.Width = 150
+        Me.ActionColumn.Text = "Action"
+        Me.ActionColumn.Width = 150
         '
-        'UsbEventColumn9
+        'UsbActionTagColumn
         '
-        Me.UsbEventColumn9.Text = "Action Type Tag"
-        Me.UsbEventColumn9.Width = 0
+        Me.UsbActionTagColumn.Text = "Action Type Tag"
+        Me.UsbActionTagColumn.Width = 0
         '
-        'UsbEventColumn12
+        'UsbPluginOutTagColumn
         '
-        Me.UsbEventColumn12.Text = "Plug in out Tag"
-        Me.UsbEventColumn12.Width = 0
+        Me.UsbPluginOutTagColumn.Text = "Plug in out Tag"
+        Me.UsbPluginOutTagColumn.Width = 0
         '
         'Bar1
         '
@@ -1647,7 +1647,7 @@ Partial Class frmMain
         '
         'livPrograms
         '
-        Me.livPrograms.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeaderFirst, Me.ColumnHeaderSecond, Me.StatusColumn})
+        Me.livPrograms.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ProgramNameColumn, Me.IdColumn, Me.StatusColumn})
         Me.livPrograms.FullRowSelect = True
         Me.livPrograms.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
         Me.livPrograms.HideSelection = False
@@ -1660,15 +1660,15 @@ Partial Class frmMain
         Me.livPrograms.UseCompatibleStateImageBehavior = False
         Me.livPrograms.View = System.Windows.Forms.View.Details
         '
-        'ColumnHeaderFirst
+        'ProgramNameColumn
         '
-        Me.ColumnHeaderFirst.Text = "Application (Process)"
-        Me.ColumnHeaderFirst.Width = 340
+        Me.ProgramNameColumn.Text = "Application (Process)"
+        Me.ProgramNameColumn.Width = 340
         '
-        'ColumnHeaderSecond
+        'IdColumn
         '
-        Me.ColumnHeaderSecond.Text = "ID"
-        Me.ColumnHeaderSecond.Width = 0
+        Me.IdColumn.Text = "ID"
+        Me.IdColumn.Width = 0
         '
         'StatusColumn
         '

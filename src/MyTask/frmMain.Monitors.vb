@@ -93,12 +93,12 @@ Partial Public Class frmMain
         ' This creates the counter for the current selection and sets the OK button state.
         livPrograms_SelectedIndexChanged(Nothing, Nothing)
 
-        TimerTwo.Enabled = True
+        InitProcessUsageTimer.Enabled = True
     End Sub
-    Private Sub TimerTwo_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerTwo.Tick
+    Private Sub InitProcessUsageTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InitProcessUsageTimer.Tick
         ' This is a one-shot timer. It is disposed on the first tick so the process list is built
         ' only once, after loading.
-        TimerTwo.Dispose()
+        InitProcessUsageTimer.Dispose()
         RefreshProcessList()
         ' Process edits are saved only from here on, so filling the controls during load does not
         ' write back to the settings.
@@ -488,11 +488,11 @@ Partial Public Class frmMain
         chkNetworkTrafficLastInput.Checked = TaskSettings.NetworkNoInput
         chbNetworkBeep.Checked = TaskSettings.NetworkBeep
 
-        TimerFive.Enabled = True
+        NetworkTrafficStartupTimer.Enabled = True
     End Sub
 
-    Private Sub TimerFive_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerFive.Tick
-        TimerFive.Dispose()
+    Private Sub NetworkTrafficStartupTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NetworkTrafficStartupTimer.Tick
+        NetworkTrafficStartupTimer.Dispose()
         ' The adapter name is used as the counter instance, which writes "(", ")", "#", "/" and
         ' "\" as "[", "]" and "_". With several connected adapters, the last one WMI returns is used.
         PendingStatusText = GetConnectedAdapterName().Replace("(", "[").Replace(")", "]").Replace("#", "_").Replace("/", "_").Replace("\", "_") 'Получить имя активного сетевого подключения

@@ -11,13 +11,6 @@ Namespace MyTask
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents UsbEventColumn7 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents UsbEventColumn8 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents UsbEventColumn9 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents UsbEventColumn10 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents UsbEventColumn11 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents UsbEventColumn12 As System.Windows.Forms.ColumnHeader
-
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = My.Application.Info.Title & " v" & My.Application.Info.Version.Major & "." & My.Application.Info.Version.Minor
 

@@ -6,27 +6,6 @@ Partial Public Class frmMain
     'Required by the Windows Form Designer
     Private _components As System.ComponentModel.IContainer
 
-    ''' <summary>
-    ''' Windows Forms timers tick on the UI thread through the message loop, so their handlers may
-    ''' update bars and labels directly. A handler that blocks also holds up every other timer and
-    ''' the whole window, and no timer ticks while that thread is busy.
-    ''' </summary>
-    Friend WithEvents CpuUsageStartMonitorTimer As System.Windows.Forms.Timer
-    Friend WithEvents InitProcessUsageTimer As System.Windows.Forms.Timer
-    Friend WithEvents ProcessUsageImageList As System.Windows.Forms.ImageList
-    Friend WithEvents ProcessUsageStartMonitorTimer As System.Windows.Forms.Timer
-    Friend WithEvents InputStartMonitorTimer As System.Windows.Forms.Timer
-    Friend WithEvents NetworkTrafficStartupTimer As System.Windows.Forms.Timer
-    Friend WithEvents NetworkTrafficStartMonitorTimer As System.Windows.Forms.Timer
-    Friend WithEvents TakeRestStartMonitorTimer As System.Windows.Forms.Timer
-    Friend WithEvents FileBrowseDialog As System.Windows.Forms.OpenFileDialog
-    ''' <summary>
-    ''' A NotifyIcon stays in the notification area until it is hidden or disposed. If the process
-    ''' ends while it is still visible, the icon remains until the pointer passes over it.
-    ''' </summary>
-    Friend WithEvents TrayIcon2 As System.Windows.Forms.NotifyIcon
-    Friend WithEvents ProgramNameColumn As System.Windows.Forms.ColumnHeader
-    Friend WithEvents IdColumn As System.Windows.Forms.ColumnHeader
     Friend WithEvents btiAddUSBEvent As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btiUSBRemove As DevComponents.DotNetBar.ButtonItem
     Friend WithEvents btiUSBRemoveAll As DevComponents.DotNetBar.ButtonItem
