@@ -202,7 +202,7 @@ Partial Public Class frmMain
         clbWeekDay.Items.Add("Пятница")
         clbWeekDay.Items.Add("Суббота")
         clbWeekDay.Items.Add("Воскресенье")
-        IsCpuMonitoring = True
+        IsScheduledTaskLoaded = True
     End Sub
 
     Private Sub radRunOnce_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles radRunOnce.CheckedChanged, radDay.CheckedChanged, radWeek.CheckedChanged, radMonth.CheckedChanged, radLogon.CheckedChanged
@@ -453,7 +453,7 @@ Partial Public Class frmMain
         chbCPUUsageBeep.Checked = TaskSettings.CpuBeep
         CpuUsageTimer.Enabled = True
         OkButton.Enabled = True
-        IsCpuAboveThreshold = True
+        IsCpuUsageLoaded = True
     End Sub
 
     Private Sub CpuUsageTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CpuUsageTimer.Tick

@@ -39,7 +39,7 @@ Partial Public Class frmMain
     Private Sub nudCPUUsageThreshold_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudCPUUsageThreshold.ValueChanged, nudCPUUsageDuration.ValueChanged, chkCPUUsageLastInput.CheckedChanged
         ' Only when this flag is set do edits reach TaskSettings, so setting controls during load
         ' does not save them.
-        If IsCpuAboveThreshold Then
+        If IsCpuUsageLoaded Then
             TaskSettings.CpuUsageThreshold = Convert.ToInt32(nudCPUUsageThreshold.Value)
             TaskSettings.CpuUsageDurationMin = Convert.ToInt32(nudCPUUsageDuration.Value)
             TaskSettings.CpuUsageNoInput = chkCPUUsageLastInput.Checked
@@ -47,7 +47,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CBCPUUsageAboveorLower_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBCPUUsageAboveorLower.SelectedIndexChanged
-        If IsCpuAboveThreshold Then
+        If IsCpuUsageLoaded Then
             TaskSettings.CpuUsageAboveLower = CBCPUUsageAboveorLower.SelectedValue.ToString
         End If
     End Sub
@@ -102,7 +102,7 @@ Partial Public Class frmMain
         RefreshProcessList()
         ' Process edits are saved only from here on, so filling the controls during load does not
         ' write back to the settings.
-        IsProcessUsageMonitoring = True
+        IsProcessUsageLoaded = True
     End Sub
 
     Private Sub RefreshProcessList()
@@ -232,7 +232,7 @@ Partial Public Class frmMain
         LastProcessTime = Environment.TickCount
 
         SetRunningState(False)
-        IsInputMonitoring = False
+        IsProcessExited = False
         livPrograms.SelectedItems.Item(0).SubItems(2).Text = "Отслеживание"
         ProcessUsageTimer.Enabled = True
     End Sub
@@ -246,7 +246,7 @@ Partial Public Class frmMain
         lbiProcessUsageRemainSecond.Visible = False
         SetRunningState(True)
         ' The status cell is cleared only if the process is still readable.
-        If IsInputMonitoring = False Then
+        If IsProcessExited = False Then
             livPrograms.SelectedItems.Item(0).SubItems(2).Text = ""
         End If
     End Sub
@@ -265,11 +265,11 @@ Partial Public Class frmMain
             If Process.GetProcessById(CInt(livPrograms.SelectedItems.Item(0).SubItems(1).Text)).HasExited Then Throw New ArgumentException()
             lbiProcessUsageProcessorTime.Text = livPrograms.SelectedItems.Item(0).Text.Split("."c)(0) & " использует ЦП: " & ProcessDurationSeconds.ToString & "%"
             System.Windows.Forms.Application.DoEvents()
-            IsInputMonitoring = False
+            IsProcessExited = False
         Catch
             ' A failed read means the counter could not sample the process, for example because it
             ' has exited. The flag makes this tick take the exit branch below.
-            IsInputMonitoring = True
+            IsProcessExited = True
             If IsMonitoringEnabled = False Then ProcessUsageStopMonitor() : Exit Sub
         End Try
         If IsMonitoringEnabled Then
@@ -278,8 +278,8 @@ Partial Public Class frmMain
             If ProcessThresholdPercent > 1 Then
                 ' If the process is gone and the exit option is off, monitoring stops and the list
                 ' is rebuilt. If the option is on, the exit itself triggers the action.
-                If IsInputMonitoring = False OrElse chkProcessUsageStartProcessExit.Checked = False Then
-                    If IsInputMonitoring Then
+                If IsProcessExited = False OrElse chkProcessUsageStartProcessExit.Checked = False Then
+                    If IsProcessExited Then
                         ProcessUsageStopMonitor()
                         PBProcessUsageRefresh_Click(Nothing, Nothing)
                     Else
@@ -346,7 +346,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub chkProcessUsageStartProcessExit_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NUDProcessThreshold.ValueChanged, chkProcessUsageStartProcessExit.CheckedChanged, chkProcessUsageLastInput.CheckedChanged, nudProcessDuration.ValueChanged
-        If IsProcessUsageMonitoring Then
+        If IsProcessUsageLoaded Then
             TaskSettings.ProcessThreshold = Convert.ToInt32(NUDProcessThreshold.Value)
             TaskSettings.ProcessDurationMin = Convert.ToInt32(nudProcessDuration.Value)
             TaskSettings.ProcessExitStartAction = chkProcessUsageStartProcessExit.Checked
@@ -355,7 +355,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub CBProcessUsageLowerAbove_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBProcessUsageLowerAbove.SelectedIndexChanged
-        If IsProcessUsageMonitoring Then
+        If IsProcessUsageLoaded Then
             TaskSettings.ProcessAboveLower = CBProcessUsageLowerAbove.SelectedValue
         End If
     End Sub
@@ -376,7 +376,7 @@ Partial Public Class frmMain
         OkButton.Enabled = True
         ' This flag gates saving the input duration and is set only after the stored value is
         ' loaded.
-        IsNetworkMonitoring = True
+        IsMonitorInputLoaded = True
     End Sub
 
     Private Sub MonitorInputTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MonitorInputTimer.Tick
@@ -456,7 +456,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub nudNoInputDuration_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudNoInputDuration.ValueChanged
-        If IsNetworkMonitoring Then
+        If IsMonitorInputLoaded Then
             TaskSettings.InputDurationMin = Convert.ToInt32(nudNoInputDuration.Value)
         End If
     End Sub
@@ -511,7 +511,7 @@ Partial Public Class frmMain
         OkButton.Enabled = True
         ' This flag gates saving the network settings. It is set after loading, even if no adapter
         ' was found.
-        IsTakeRestMonitoring = True
+        IsNetworkTrafficLoaded = True
     End Sub
 
     Private Function GetConnectedAdapterName() As String ' Собираем информацию
@@ -595,7 +595,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub nudNetworkThreshold_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudNetworkThreshold.ValueChanged, nudNetworkDuration.ValueChanged, chkCPUUsageLastInput.CheckedChanged
-        If IsTakeRestMonitoring Then
+        If IsNetworkTrafficLoaded Then
             TaskSettings.NetworkTrafficThreshold = Convert.ToInt32(nudNetworkThreshold.Value)
             TaskSettings.NetworkDurationMin = Convert.ToInt32(nudNetworkDuration.Value)
             TaskSettings.NetworkNoInput = chkNetworkTrafficLastInput.Checked
@@ -603,13 +603,13 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub chkNetworkTrafficLastInput_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkNetworkTrafficLastInput.CheckedChanged
-        If IsTakeRestMonitoring Then
+        If IsNetworkTrafficLoaded Then
             TaskSettings.NetworkNoInput = chkNetworkTrafficLastInput.Checked
         End If
     End Sub
 
     Private Sub CBNetworkTrafficLowrAbove_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBNetworkTrafficLowrAbove.SelectedIndexChanged
-        If IsTakeRestMonitoring Then
+        If IsNetworkTrafficLoaded Then
             TaskSettings.NetworkAboveLower = CBNetworkTrafficLowrAbove.SelectedValue.ToString
         End If
     End Sub

@@ -88,7 +88,7 @@ Partial Public Class frmMain
         ' For each tab, a clear flag reloads the saved settings into the controls. A set flag
         ' resumes that tab's timer and keeps the values already on screen.
         If SuperTabControl1.SelectedTab Is stiScheduledTask Then    ' 任务计划
-            If Not IsCpuMonitoring Then
+            If Not IsScheduledTaskLoaded Then
 
                 FillWeekDays()
 
@@ -98,7 +98,7 @@ Partial Public Class frmMain
 
         ElseIf SuperTabControl1.SelectedTab Is stiCPUUsage Then
 
-            If Not IsCpuAboveThreshold Then
+            If Not IsCpuUsageLoaded Then
                 LoadCpuSettings()
             Else
                 CpuUsageTimer.Enabled = True
@@ -106,7 +106,7 @@ Partial Public Class frmMain
             End If
         ElseIf SuperTabControl1.SelectedTab Is stiProcessUsage Then
 
-            If Not IsProcessUsageMonitoring Then
+            If Not IsProcessUsageLoaded Then
                 LoadProcessSettings()
             Else
                 ProcessUsageTimer.Enabled = True
@@ -115,7 +115,7 @@ Partial Public Class frmMain
         ElseIf SuperTabControl1.SelectedTab Is stiMonitorInput Then
 
 
-            If Not IsNetworkMonitoring Then
+            If Not IsMonitorInputLoaded Then
 
                 LoadInputSettings()
             Else
@@ -124,7 +124,7 @@ Partial Public Class frmMain
             End If
         ElseIf SuperTabControl1.SelectedTab Is stiNetworkTraffic Then
 
-            If Not IsTakeRestMonitoring Then
+            If Not IsNetworkTrafficLoaded Then
                 LoadNetworkSettings()
             Else
                 NetworkTrafficTimer.Enabled = True
@@ -132,7 +132,7 @@ Partial Public Class frmMain
             End If
         ElseIf SuperTabControl1.SelectedTab Is stiTakeRest Then
 
-            If Not IsSessionEventMonitoring Then
+            If Not IsTakeRestLoaded Then
                 LoadRestSettings()
             Else
                 TakeRestTimer.Enabled = True
@@ -141,7 +141,7 @@ Partial Public Class frmMain
 
         ElseIf SuperTabControl1.SelectedTab Is stiUSBEvent Then
 
-            If Not IsUsbMonitoring Then
+            If Not IsUsbEventLoaded Then
                 LoadUsbSettings()
             Else
                 OkButton.Enabled = True
@@ -149,7 +149,7 @@ Partial Public Class frmMain
 
         ElseIf SuperTabControl1.SelectedTab Is stiSessionEvents Then
 
-            If Not IsAutoMonitorEnabled Then
+            If Not IsSessionEventLoaded Then
                 LoadSessionEventSettings()
             Else
                 OkButton.Enabled = True
@@ -312,7 +312,7 @@ Partial Public Class frmMain
         chkRestAutoMonitor.Checked = IsAutoMonitorSet(TaskSettings.EnumTaskType.Rest.ToString)
         OkButton.Enabled = True
         ' This flag gates saving the interval and is set only after the stored value is loaded.
-        IsSessionEventMonitoring = True
+        IsTakeRestLoaded = True
     End Sub
 
     Public Sub TakeRestStartMonitor()
@@ -360,7 +360,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub nudTakeRestInterval_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudTakeRestInterval.ValueChanged
-        If IsSessionEventMonitoring Then
+        If IsTakeRestLoaded Then
             TaskSettings.RestInterval = Convert.ToInt32(nudTakeRestInterval.Value)
         End If
     End Sub
@@ -426,11 +426,11 @@ Partial Public Class frmMain
         livSessionEvents_SelectedIndexChanged(Nothing, Nothing)
         OkButton.Enabled = True
         ' Set last, so loading the rows does not save them back half-way.
-        IsAutoMonitorEnabled = True
+        IsSessionEventLoaded = True
     End Sub
 
     Private Sub SaveSessionEvents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles livSessionEvents.ItemChecked
-        If IsAutoMonitorEnabled Then
+        If IsSessionEventLoaded Then
             TaskSettings.SessionEvents = EventListToStrings(livSessionEvents)
         End If
     End Sub
@@ -515,11 +515,11 @@ Partial Public Class frmMain
         livUSBEvent_SelectedIndexChanged(Nothing, Nothing)
         OkButton.Enabled = True
         ' Set last, so loading the rows does not save them back half-way.
-        IsUsbMonitoring = True
+        IsUsbEventLoaded = True
     End Sub
 
     Private Sub SaveUsbEvents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles livUSBEvent.ItemChecked
-        If IsUsbMonitoring Then
+        If IsUsbEventLoaded Then
             TaskSettings.UsbEvents = EventListToStrings(livUSBEvent)
         End If
     End Sub

@@ -74,7 +74,7 @@ Partial Public Class frmMain
     Private DefaultTabItem As DevComponents.DotNetBar.SuperTabItem
     ''' <summary>
     ''' Until they are assigned, Boolean fields start False and String and object fields start
-    ''' Nothing. Every Is...Monitoring flag therefore begins off, and code that reads a counter,
+    ''' Nothing. Every Is...Loaded flag therefore begins off, and code that reads a counter,
     ''' task, file path or task name before it is set gets Nothing.
     ''' </summary>
     Private IsInitialized As Boolean
@@ -90,7 +90,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private TaskSchedulerService As Global.TaskScheduler.ScheduledTasks
     Private CurrentTask As Global.TaskScheduler.Task
-    Private IsCpuMonitoring As Boolean
+    Private IsScheduledTaskLoaded As Boolean
     ''' <summary>
     ''' The three PerformanceCounter fields are components and IDisposable, so replacing one without
     ''' disposing the old one keeps its resources until finalization. If a counter reads a rate such
@@ -105,13 +105,13 @@ Partial Public Class frmMain
     Private CpuThresholdPercent As Integer
     Private CpuDurationSeconds As Integer
     Private LastCpuSampleTime As Long
-    Private IsCpuAboveThreshold As Boolean
-    Private IsProcessUsageMonitoring As Boolean
+    Private IsCpuUsageLoaded As Boolean
+    Private IsProcessUsageLoaded As Boolean
     Private ProcessThresholdPercent As Integer
     Private LastProcessTime As Long
     Private ProcessDurationSeconds As Integer
-    Private IsInputMonitoring As Boolean
-    Private IsNetworkMonitoring As Boolean
+    Private IsProcessExited As Boolean
+    Private IsMonitorInputLoaded As Boolean
     ''' <summary>
     ''' Global again keeps a name declared inside MyTask from shadowing SystemNative.
     ''' </summary>
@@ -130,11 +130,11 @@ Partial Public Class frmMain
     Private LastNetworkBytes As Long
     Private NetworkThresholdKbps As Integer
     Private PendingStatusText As String
-    Private IsTakeRestMonitoring As Boolean
+    Private IsNetworkTrafficLoaded As Boolean
     Private LastInputTime As Long
     Private TakeRestCount As Integer
-    Private IsSessionEventMonitoring As Boolean
-    Private IsUsbMonitoring As Boolean
+    Private IsTakeRestLoaded As Boolean
+    Private IsUsbEventLoaded As Boolean
 
     'Monitor USB
     Friend WithEvents UsbInsertWatcher As System.Management.ManagementEventWatcher
@@ -148,10 +148,10 @@ Partial Public Class frmMain
     Friend WithEvents UsbRemovalWatcher As System.Management.ManagementEventWatcher
 
     ''' <summary>
-    ''' This flag is separate from IsMonitoringEnabled and from the per-monitor Is...Monitoring
+    ''' This flag is separate from IsMonitoringEnabled and from the other tabs' Is...Loaded
     ''' flags, so changing one does not change the others.
     ''' </summary>
-    Private IsAutoMonitorEnabled As Boolean
+    Private IsSessionEventLoaded As Boolean
 
 End Class
 End Namespace
