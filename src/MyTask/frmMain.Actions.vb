@@ -64,7 +64,7 @@ Partial Public Class frmMain
                 TabControl1.Enabled = False
         End Select
         ' ExecuteAction dispatches on this name.
-        SelectedTaskName = cboActionType.SelectedValue.ToString
+        SelectedActionName = cboActionType.SelectedValue.ToString
     End Sub
 
     Private Function ValidateActionInput() As Boolean
@@ -170,23 +170,23 @@ Partial Public Class frmMain
     Private Sub ExecuteAction()
         ' The action name goes first, then its argument. Paths and text are quoted so spaces stay
         ' inside one argument.
-        If SelectedTaskName = PublicEnum.EnumActionType.RunFile.ToString Then
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, (SelectedTaskName & " """ & txtFileURL.Text & """"))
-        ElseIf SelectedTaskName = PublicEnum.EnumActionType.OpenURL.ToString Then
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, (SelectedTaskName & " """ & txtURL.Text & """"))
-        ElseIf SelectedTaskName = PublicEnum.EnumActionType.Reminder.ToString Then
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedTaskName & " " & NUDReminderTime.Value.ToString)
-        ElseIf SelectedTaskName = PublicEnum.EnumActionType.KillProcess.ToString Then
+        If SelectedActionName = PublicEnum.EnumActionType.RunFile.ToString Then
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, (SelectedActionName & " """ & txtFileURL.Text & """"))
+        ElseIf SelectedActionName = PublicEnum.EnumActionType.OpenURL.ToString Then
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, (SelectedActionName & " """ & txtURL.Text & """"))
+        ElseIf SelectedActionName = PublicEnum.EnumActionType.Reminder.ToString Then
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedActionName & " " & NUDReminderTime.Value.ToString)
+        ElseIf SelectedActionName = PublicEnum.EnumActionType.KillProcess.ToString Then
             ' Killing a process goes straight to tskill.exe with the process name, not through the
             ' launcher.
             Call Process.Start((Environment.SystemDirectory & "\tskill.exe"), txtKillProcess.Text.Trim)
-        ElseIf SelectedTaskName = PublicEnum.EnumActionType.CreateRestorePoint.ToString Then
+        ElseIf SelectedActionName = PublicEnum.EnumActionType.CreateRestorePoint.ToString Then
             ' The restore point description includes today's short date.
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedTaskName & " """ & "By Windows 7 Manager (" & Now.ToShortDateString & ")" & """")
-        ElseIf SelectedTaskName = PublicEnum.EnumActionType.LockDesktop.ToString Then
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedTaskName & " """ & nudCountdownDuration.Value.ToString & """")
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedActionName & " """ & "By Windows 7 Manager (" & Now.ToShortDateString & ")" & """")
+        ElseIf SelectedActionName = PublicEnum.EnumActionType.LockDesktop.ToString Then
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedActionName & " """ & nudCountdownDuration.Value.ToString & """")
         Else
-            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedTaskName)
+            Call Process.Start(TaskSettings.LaunchTaskCommandPath, SelectedActionName)
         End If
     End Sub
 
@@ -209,29 +209,29 @@ Partial Public Class frmMain
         If radRunOnce.Checked Then
             DateTimePicker1.Enabled = True
             ' Run once shows a full picker. Repeating triggers switch to a spin control with only
-            ' RunningParameters as the format.
-            DateTimePicker1.CustomFormat = RunningFilePath & " " & RunningParameters
+            ' TimeFormat as the format.
+            DateTimePicker1.CustomFormat = DateFormat & " " & TimeFormat
             DateTimePicker1.ShowUpDown = False
             nudWeek.Enabled = False
             clbWeekDay.Enabled = False
             clbMonthDay.Enabled = False
         ElseIf radDay.Checked Then
             DateTimePicker1.Enabled = True
-            DateTimePicker1.CustomFormat = RunningParameters
+            DateTimePicker1.CustomFormat = TimeFormat
             DateTimePicker1.ShowUpDown = True
             nudWeek.Enabled = False
             clbWeekDay.Enabled = False
             clbMonthDay.Enabled = False
         ElseIf radWeek.Checked Then
             DateTimePicker1.Enabled = True
-            DateTimePicker1.CustomFormat = RunningParameters
+            DateTimePicker1.CustomFormat = TimeFormat
             DateTimePicker1.ShowUpDown = True
             nudWeek.Enabled = True
             clbWeekDay.Enabled = True
             clbMonthDay.Enabled = False
         ElseIf radMonth.Checked Then
             DateTimePicker1.Enabled = True
-            DateTimePicker1.CustomFormat = RunningParameters
+            DateTimePicker1.CustomFormat = TimeFormat
             DateTimePicker1.ShowUpDown = True
             nudWeek.Enabled = False
             clbWeekDay.Enabled = False
@@ -369,7 +369,7 @@ Partial Public Class frmMain
                 CurrentTask.Parameters = cboActionType.SelectedValue.ToString
             Case PublicEnum.EnumActionType.CreateRestorePoint.ToString
                 CurrentTask.ApplicationName = TaskSettings.LaunchTaskCommandPath
-                CurrentTask.Parameters = SelectedTaskName & " """ & "By Windows 7 Manager (" & Now.ToShortDateString & ")" & """"
+                CurrentTask.Parameters = SelectedActionName & " """ & "By Windows 7 Manager (" & Now.ToShortDateString & ")" & """"
             Case Else
 
         End Select
@@ -472,13 +472,13 @@ Partial Public Class frmMain
         CpuUsageCounter.InstanceName = "_Total"
         ' A rate counter such as % Processor Time returns 0 on its first NextValue call, so the
         ' first reading is not a real load.
-        CpuThresholdPercent = CInt(CpuUsageCounter.NextValue())
-        lbiCPUUsageTotal.Text = "Загрузка ЦП: " & CpuThresholdPercent.ToString() & "%"
+        CpuUsagePercent = CInt(CpuUsageCounter.NextValue())
+        lbiCPUUsageTotal.Text = "Загрузка ЦП: " & CpuUsagePercent.ToString() & "%"
         Application.DoEvents()
         If IsMonitoringEnabled Then
             ' At one second or less the action runs once, and monitoring is stopped so it does not
             ' repeat on later ticks.
-            If CpuDurationSeconds <= 1 Then
+            If CpuRemainSeconds <= 1 Then
                 ExecuteAction()
                 CPUUsageStopMonitor()
             Else
@@ -486,21 +486,21 @@ Partial Public Class frmMain
                 ' needs the condition to hold for the whole duration. A load exactly equal to the
                 ' limit counts as above.
                 If (CBCPUUsageAboveorLower.SelectedValue.ToString() = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso _
-                CpuThresholdPercent >= nudCPUUsageThreshold.Value) OrElse (CBCPUUsageAboveorLower.SelectedValue.ToString() = TaskSettings.EnumLowerAbove.Above.ToString AndAlso _
-                CpuThresholdPercent < nudCPUUsageThreshold.Value) Then
-                    LastCpuSampleTime = Environment.TickCount
+                CpuUsagePercent >= nudCPUUsageThreshold.Value) OrElse (CBCPUUsageAboveorLower.SelectedValue.ToString() = TaskSettings.EnumLowerAbove.Above.ToString AndAlso _
+                CpuUsagePercent < nudCPUUsageThreshold.Value) Then
+                    CpuCountdownStart = Environment.TickCount
                 End If
                 ' Remaining seconds are the duration in seconds minus the time since the last
-                ' reset. For example, 5 minutes with 120000 ms since LastCpuSampleTime gives 300 -
+                ' reset. For example, 5 minutes with 120000 ms since CpuCountdownStart gives 300 -
                 ' 120 = 180.
-                CpuDurationSeconds = CInt((nudCPUUsageDuration.Value * 60) - (Environment.TickCount - LastCpuSampleTime) / 1000)
-                lbiCPUUsageRemainSecond.Text = "Осталось: " & CpuDurationSeconds & "s"
+                CpuRemainSeconds = CInt((nudCPUUsageDuration.Value * 60) - (Environment.TickCount - CpuCountdownStart) / 1000)
+                lbiCPUUsageRemainSecond.Text = "Осталось: " & CpuRemainSeconds & "s"
                 Application.DoEvents()
                 ' Once the remaining time is at or below ReminderSeconds, the beep sounds on every
                 ' tick.
-                If chbCPUUsageBeep.Checked AndAlso CpuDurationSeconds <= ReminderSeconds Then Console.Beep()
+                If chbCPUUsageBeep.Checked AndAlso CpuRemainSeconds <= ReminderSeconds Then Console.Beep()
                 If chkCPUUsageLastInput.Checked AndAlso TaskSettings.IsUserIdle() Then
-                    LastCpuSampleTime = Environment.TickCount
+                    CpuCountdownStart = Environment.TickCount
                 End If
             End If
         End If

@@ -18,8 +18,8 @@ Partial Public Class frmMain
         System.Windows.Forms.Application.DoEvents()
         lbiCPUUsageRemainSecond.Visible = True
         ' The countdown is kept in seconds. For example, 5 min gives 300.
-        CpuDurationSeconds = Convert.ToInt32(nudCPUUsageDuration.Value * 60)
-        LastCpuSampleTime = Environment.TickCount
+        CpuRemainSeconds = Convert.ToInt32(nudCPUUsageDuration.Value * 60)
+        CpuCountdownStart = Environment.TickCount
         SetRunningState(False)
         CpuUsageTimer.Enabled = True
     End Sub
@@ -228,8 +228,8 @@ Partial Public Class frmMain
         System.Windows.Forms.Application.DoEvents()
         lbiProcessUsageRemainSecond.Visible = True
         ' The countdown is kept in seconds. For example, 5 min gives 300.
-        ProcessThresholdPercent = Convert.ToInt32(nudProcessDuration.Value * 60)
-        LastProcessTime = Environment.TickCount
+        ProcessRemainSeconds = Convert.ToInt32(nudProcessDuration.Value * 60)
+        ProcessCountdownStart = Environment.TickCount
 
         SetRunningState(False)
         IsProcessExited = False
@@ -259,11 +259,11 @@ Partial Public Class frmMain
             ' "% Processor Time" for a process is summed over all cores and can exceed 100, so it
             ' is divided by the core count to get a share of the whole machine. For example, 200
             ' on 4 cores gives 50%.
-            ProcessDurationSeconds = CInt(CInt(CpuUsageCounter.NextValue) / Environment.ProcessorCount)
+            ProcessUsagePercent = CInt(CInt(CpuUsageCounter.NextValue) / Environment.ProcessorCount)
             ' Mono's counter reads 0 for a process that has exited; this throws for it instead. A
             ' process that is not Mono's child is still found until its HasExited has been read.
             If Process.GetProcessById(CInt(livPrograms.SelectedItems.Item(0).SubItems(1).Text)).HasExited Then Throw New ArgumentException()
-            lbiProcessUsageProcessorTime.Text = livPrograms.SelectedItems.Item(0).Text.Split("."c)(0) & " использует ЦП: " & ProcessDurationSeconds.ToString & "%"
+            lbiProcessUsageProcessorTime.Text = livPrograms.SelectedItems.Item(0).Text.Split("."c)(0) & " использует ЦП: " & ProcessUsagePercent.ToString & "%"
             System.Windows.Forms.Application.DoEvents()
             IsProcessExited = False
         Catch
@@ -275,7 +275,7 @@ Partial Public Class frmMain
         If IsMonitoringEnabled Then
             ' The countdown value doubles as the trigger: once it falls to 1 or below, monitoring
             ' stops and the action runs.
-            If ProcessThresholdPercent > 1 Then
+            If ProcessRemainSeconds > 1 Then
                 ' If the process is gone and the exit option is off, monitoring stops and the list
                 ' is rebuilt. If the option is on, the exit itself triggers the action.
                 If IsProcessExited = False OrElse chkProcessUsageStartProcessExit.Checked = False Then
@@ -286,24 +286,24 @@ Partial Public Class frmMain
                         ' In "Lower" mode, usage at or above the threshold restarts the countdown;
                         ' in "Above" mode, usage below it does. The countdown only advances while
                         ' the chosen condition holds without a break.
-                        If (CBProcessUsageLowerAbove.SelectedValue.ToString = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso ProcessDurationSeconds >= NUDProcessThreshold.Value) OrElse (CBProcessUsageLowerAbove.SelectedValue.ToString = TaskSettings.EnumLowerAbove.Above.ToString AndAlso ProcessDurationSeconds < NUDProcessThreshold.Value) Then
-                            LastProcessTime = Environment.TickCount
+                        If (CBProcessUsageLowerAbove.SelectedValue.ToString = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso ProcessUsagePercent >= NUDProcessThreshold.Value) OrElse (CBProcessUsageLowerAbove.SelectedValue.ToString = TaskSettings.EnumLowerAbove.Above.ToString AndAlso ProcessUsagePercent < NUDProcessThreshold.Value) Then
+                            ProcessCountdownStart = Environment.TickCount
                         End If
                         ' The remaining seconds are the set minutes minus the seconds since the
                         ' last restart. For example, 5 min with 120 s elapsed gives 300 - 120 =
                         ' 180.
-                        ProcessThresholdPercent = CInt(Convert.ToDouble(nudProcessDuration.Value * 60) - (Environment.TickCount - LastProcessTime) / 1000)
-                        lbiProcessUsageRemainSecond.Text = "Осталось: " & ProcessThresholdPercent & "s"
+                        ProcessRemainSeconds = CInt(Convert.ToDouble(nudProcessDuration.Value * 60) - (Environment.TickCount - ProcessCountdownStart) / 1000)
+                        lbiProcessUsageRemainSecond.Text = "Осталось: " & ProcessRemainSeconds & "s"
                         System.Windows.Forms.Application.DoEvents()
                         ' Once the remaining time is at or below ReminderSeconds, it beeps on
                         ' every tick until the action runs.
-                        If chbProcessUsageBeep.Checked AndAlso ProcessThresholdPercent <= ReminderSeconds Then
+                        If chbProcessUsageBeep.Checked AndAlso ProcessRemainSeconds <= ReminderSeconds Then
                             Console.Beep()
                         End If
                         ' Whenever IsUserIdle returns true with this option on, the countdown
                         ' restarts.
                         If chkProcessUsageLastInput.Checked AndAlso TaskSettings.IsUserIdle() Then
-                            LastProcessTime = Environment.TickCount
+                            ProcessCountdownStart = Environment.TickCount
                         End If
                     End If
                 Else
@@ -389,27 +389,27 @@ Partial Public Class frmMain
         MonitorInputTimer.Enabled = True
     End Sub
 
-    Private Function IsInputIdleTimeExceeded(ByVal TimeSecondInputStart As Long) As Boolean
+    Private Function IsInputIdleTimeExceeded(ByVal limitSeconds As Long) As Boolean
         Try
 
             ' The return value is not used. The call only refreshes InputInfo,
             ' which the comparison below reads.
             GetIdleTime()
-            ' IdleTime changes whenever new keyboard or mouse input arrives. Each change restarts
-            ' the idle baseline, so only an unbroken quiet period counts.
-            If PreviousIdleTime <> InputInfo.IdleTime Then
-                PreviousIdleTime = InputInfo.IdleTime
-                PreviousKernelTime = Environment.TickCount
+            ' InputInfo.Time changes whenever new keyboard or mouse input arrives. Each change
+            ' restarts the idle baseline, so only an unbroken quiet period counts.
+            If LastInputTick <> InputInfo.Time Then
+                LastInputTick = InputInfo.Time
+                IdleStartTime = Environment.TickCount
                 ' For example, 10 min with 90 s since the baseline gives (600000 - 90000) / 1000 =
                 ' 510 s left.
-                lbiInputRemainSecond.Text = "Осталось: " & Convert.ToInt32((nudNoInputDuration.Value * 60 * 1000 - (Environment.TickCount - PreviousKernelTime)) / 1000) & "s"
+                lbiInputRemainSecond.Text = "Осталось: " & Convert.ToInt32((nudNoInputDuration.Value * 60 * 1000 - (Environment.TickCount - IdleStartTime)) / 1000) & "s"
                 System.Windows.Forms.Application.DoEvents()
                 Return False
             Else
-                lbiInputRemainSecond.Text = "Осталось: " & Convert.ToInt32((nudNoInputDuration.Value * 60 * 1000 - (Environment.TickCount - PreviousKernelTime)) / 1000) & "s"
+                lbiInputRemainSecond.Text = "Осталось: " & Convert.ToInt32((nudNoInputDuration.Value * 60 * 1000 - (Environment.TickCount - IdleStartTime)) / 1000) & "s"
                 System.Windows.Forms.Application.DoEvents()
                 ' Elapsed milliseconds are converted to seconds before comparing with the limit.
-                If (Environment.TickCount - PreviousKernelTime) / 1000 >= TimeSecondInputStart Then
+                If (Environment.TickCount - IdleStartTime) / 1000 >= limitSeconds Then
                     Return True
                 End If
             End If
@@ -425,8 +425,8 @@ Partial Public Class frmMain
             InputInfo.Size = Marshal.SizeOf(InputInfo)
             Dim executed = TaskSettings.GetLastInputInfo(InputInfo)
             If Not executed Then Return 0
-            ' IdleTime's 32 bits are read as a signed value, as Environment.TickCount gives them.
-            LastInputTicks = Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.IdleTime), 0)
+            ' Time's 32 bits are read as a signed value, as Environment.TickCount gives them.
+            LastInputTicks = Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.Time), 0)
             Return LastInputTicks
         Catch
         End Try
@@ -495,17 +495,17 @@ Partial Public Class frmMain
         NetworkTrafficStartupTimer.Dispose()
         ' The adapter name is used as the counter instance, which writes "(", ")", "#", "/" and
         ' "\" as "[", "]" and "_". With several connected adapters, the last one WMI returns is used.
-        PendingStatusText = GetConnectedAdapterName().Replace("(", "[").Replace(")", "]").Replace("#", "_").Replace("/", "_").Replace("\", "_") 'Получить имя активного сетевого подключения
-        If PendingStatusText <> "" Then
+        NetworkAdapterName = GetConnectedAdapterName().Replace("(", "[").Replace(")", "]").Replace("#", "_").Replace("/", "_").Replace("\", "_") 'Получить имя активного сетевого подключения
+        If NetworkAdapterName <> "" Then
             Try
-                ProcessTimeCounter = New System.Diagnostics.PerformanceCounter("Network Interface", "Bytes Received/sec", PendingStatusText)
-                NetworkTrafficCounter = New System.Diagnostics.PerformanceCounter("Network Interface", "Bytes Sent/sec", PendingStatusText)
+                BytesReceivedCounter = New System.Diagnostics.PerformanceCounter("Network Interface", "Bytes Received/sec", NetworkAdapterName)
+                BytesSentCounter = New System.Diagnostics.PerformanceCounter("Network Interface", "Bytes Sent/sec", NetworkAdapterName)
                 ' The first samples are the baseline for the first tick's difference.
-                ElapsedIdleTime = ProcessTimeCounter.NextSample.RawValue
-                ElapsedKernelTime = NetworkTrafficCounter.NextSample.RawValue
+                LastBytesReceived = BytesReceivedCounter.NextSample.RawValue
+                LastBytesSent = BytesSentCounter.NextSample.RawValue
                 NetworkTrafficTimer.Enabled = True
             Catch
-                ProcessTimeCounter = Nothing
+                BytesReceivedCounter = Nothing
             End Try
         End If
         OkButton.Enabled = True
@@ -533,31 +533,31 @@ Partial Public Class frmMain
         NetworkTrafficTimer.Enabled = False
         ' Without a connected adapter whose counters could be read there is nothing to measure, and
         ' the timer stays off.
-        If ProcessTimeCounter Is Nothing Then Exit Sub
+        If BytesReceivedCounter Is Nothing Then Exit Sub
         ' The raw value of a Bytes/sec counter is a running byte total. The difference from the
         ' previous sample is the bytes moved since the last tick.
-        CurrentKernelTime = ProcessTimeCounter.NextSample.RawValue
-        CurrentUserTime = NetworkTrafficCounter.NextSample.RawValue
-        PreviousUserTime = CurrentKernelTime - ElapsedIdleTime
-        CurrentIdleTime = CurrentUserTime - ElapsedKernelTime
-        ElapsedUserTime = W7MPCL.FormatUnit.GetFormatedKB(PreviousUserTime + CurrentIdleTime)
-        lbiNetworkTrafficSpeed.Text = "Сетевой трафик: " & ElapsedUserTime & "kbps" & " (D: " & W7MPCL.FormatUnit.GetFormatedKB(PreviousUserTime) & "; U: " & W7MPCL.FormatUnit.GetFormatedKB(CurrentIdleTime) & ")"
+        BytesReceived = BytesReceivedCounter.NextSample.RawValue
+        BytesSent = BytesSentCounter.NextSample.RawValue
+        DownloadedBytes = BytesReceived - LastBytesReceived
+        UploadedBytes = BytesSent - LastBytesSent
+        NetworkTrafficKbps = W7MPCL.FormatUnit.GetFormatedKB(DownloadedBytes + UploadedBytes)
+        lbiNetworkTrafficSpeed.Text = "Сетевой трафик: " & NetworkTrafficKbps & "kbps" & " (D: " & W7MPCL.FormatUnit.GetFormatedKB(DownloadedBytes) & "; U: " & W7MPCL.FormatUnit.GetFormatedKB(UploadedBytes) & ")"
         System.Windows.Forms.Application.DoEvents()
         If IsMonitoringEnabled Then
-            If NetworkThresholdKbps > 1 Then
+            If NetworkRemainSeconds > 1 Then
                 ' Same rule as for processes. In "Lower" mode, traffic at or above the threshold
                 ' restarts the countdown; in "Above" mode, traffic below it does.
-                If (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso nudNetworkThreshold.Value <= ElapsedUserTime) OrElse (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Above.ToString AndAlso nudNetworkThreshold.Value > ElapsedUserTime) Then
-                    LastNetworkBytes = Environment.TickCount
+                If (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso nudNetworkThreshold.Value <= NetworkTrafficKbps) OrElse (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Above.ToString AndAlso nudNetworkThreshold.Value > NetworkTrafficKbps) Then
+                    NetworkCountdownStart = Environment.TickCount
                 End If
-                NetworkThresholdKbps = CInt(Convert.ToDouble(nudNetworkDuration.Value * 60) - (Environment.TickCount - LastNetworkBytes) / 1000)
-                lbiNetworkTrafficRemainSecond.Text = "Осталось: " & NetworkThresholdKbps & "s"
+                NetworkRemainSeconds = CInt(Convert.ToDouble(nudNetworkDuration.Value * 60) - (Environment.TickCount - NetworkCountdownStart) / 1000)
+                lbiNetworkTrafficRemainSecond.Text = "Осталось: " & NetworkRemainSeconds & "s"
                 System.Windows.Forms.Application.DoEvents()
-                If chbNetworkBeep.Checked AndAlso NetworkThresholdKbps <= ReminderSeconds Then
+                If chbNetworkBeep.Checked AndAlso NetworkRemainSeconds <= ReminderSeconds Then
                     Console.Beep()
                 End If
                 If chkNetworkTrafficLastInput.Checked AndAlso TaskSettings.IsUserIdle() Then
-                    LastNetworkBytes = Environment.TickCount
+                    NetworkCountdownStart = Environment.TickCount
                 End If
             Else
                 ExecuteAction()
@@ -566,8 +566,8 @@ Partial Public Class frmMain
         End If
         ' The baselines advance only after the checks, so each tick measures just its own
         ' interval.
-        ElapsedIdleTime = CurrentKernelTime
-        ElapsedKernelTime = CurrentUserTime
+        LastBytesReceived = BytesReceived
+        LastBytesSent = BytesSent
         NetworkTrafficTimer.Enabled = True
     End Sub
 
@@ -577,8 +577,8 @@ Partial Public Class frmMain
         lbiNetworkTrafficStatus.Text = "Отслеживание"
         System.Windows.Forms.Application.DoEvents()
         lbiNetworkTrafficRemainSecond.Visible = True
-        NetworkThresholdKbps = Convert.ToInt32(nudNetworkDuration.Value * 60)
-        LastNetworkBytes = Environment.TickCount
+        NetworkRemainSeconds = Convert.ToInt32(nudNetworkDuration.Value * 60)
+        NetworkCountdownStart = Environment.TickCount
         SetRunningState(False)
         NetworkTrafficTimer.Enabled = True
     End Sub

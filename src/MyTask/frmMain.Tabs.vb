@@ -322,9 +322,9 @@ Partial Public Class frmMain
         lbiTakeRestRemainSecond.Visible = True
         lbiTakeRestCounts.Visible = True
         ' The rest prompt is a notification message, whatever the action list shows.
-        SelectedTaskName = PublicEnum.EnumActionType.NotifyMessage.ToString
+        SelectedActionName = PublicEnum.EnumActionType.NotifyMessage.ToString
         RestIntervalMinutes = Convert.ToInt32(nudTakeRestInterval.Value)
-        LastInputTime = Environment.TickCount
+        RestCountdownStart = Environment.TickCount
         SetRunningState(False)
         TakeRestTimer.Enabled = True
     End Sub
@@ -340,12 +340,12 @@ Partial Public Class frmMain
     Private Sub TakeRestTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeRestTimer.Tick
         TakeRestTimer.Enabled = False
         If IsMonitoringEnabled Then
-            ' The interval counts from LastInputTime; a long pause in input counts as a rest and
+            ' The interval counts from RestCountdownStart; a long pause in input counts as a rest and
             ' starts it again, so it counts down only while the user is at the computer.
             If GetIdleTime() >= RestPauseSeconds * 1000 Then
-                LastInputTime = Environment.TickCount
+                RestCountdownStart = Environment.TickCount
             End If
-            Dim remainSeconds As Integer = CInt(RestIntervalMinutes * 60 - (Environment.TickCount - LastInputTime) / 1000)
+            Dim remainSeconds As Integer = CInt(RestIntervalMinutes * 60 - (Environment.TickCount - RestCountdownStart) / 1000)
             lbiTakeRestRemainSecond.Text = "Осталось: " & remainSeconds & "s"
             System.Windows.Forms.Application.DoEvents()
             If chbTaskRestBeep.Checked AndAlso remainSeconds <= ReminderSeconds Then Console.Beep()
@@ -353,7 +353,7 @@ Partial Public Class frmMain
                 ExecuteAction()
                 TakeRestCount += 1
                 lbiTakeRestCounts.Text = "Отдых: " & TakeRestCount
-                LastInputTime = Environment.TickCount
+                RestCountdownStart = Environment.TickCount
             End If
         End If
         TakeRestTimer.Enabled = True
@@ -487,7 +487,7 @@ Partial Public Class frmMain
     Private Sub OnSessionSwitch(sender As Object, e As SessionSwitchEventArgs)
         For Each item As ListViewItem In livSessionEvents.Items
             If item.Checked AndAlso item.SubItems(2).Text = e.Reason.ToString Then
-                SelectedTaskName = item.SubItems(3).Text
+                SelectedActionName = item.SubItems(3).Text
                 ExecuteAction()
             End If
         Next
@@ -586,7 +586,7 @@ Partial Public Class frmMain
     Private Sub RunUsbEvents(ByVal serialNumber As String, ByVal plugWay As String)
         For Each item As ListViewItem In livUSBEvent.Items
             If item.Checked AndAlso item.SubItems(1).Text = serialNumber AndAlso item.SubItems(5).Text = plugWay Then
-                SelectedTaskName = item.SubItems(4).Text
+                SelectedActionName = item.SubItems(4).Text
                 ExecuteAction()
             End If
         Next

@@ -75,15 +75,15 @@ Partial Public Class frmMain
     ''' <summary>
     ''' Until they are assigned, Boolean fields start False and String and object fields start
     ''' Nothing. Every Is...Loaded flag therefore begins off, and code that reads a counter,
-    ''' task, file path or task name before it is set gets Nothing.
+    ''' task or action name before it is set gets Nothing.
     ''' </summary>
     Private IsInitialized As Boolean
     Private IsMonitoringEnabled As Boolean
-    Private SelectedTaskName As String
+    Private SelectedActionName As String
     Private ReminderSeconds As Integer = 5
     Private RestIntervalMinutes As Integer
-    Private RunningFilePath As String = "yyyy-MM-dd"
-    Private RunningParameters As String = "HH:mm"
+    Private DateFormat As String = "yyyy-MM-dd"
+    Private TimeFormat As String = "HH:mm"
     ''' <summary>
     ''' The Global qualifier resolves the name from the root namespace, so a type or namespace
     ''' called TaskScheduler inside MyTask cannot capture it.
@@ -102,36 +102,36 @@ Partial Public Class frmMain
     ''' conversion that drops any fraction. CInt rounds half to even, so 2.5 becomes 2 and 3.5
     ''' becomes 4.
     ''' </summary>
-    Private CpuThresholdPercent As Integer
-    Private CpuDurationSeconds As Integer
-    Private LastCpuSampleTime As Long
+    Private CpuUsagePercent As Integer
+    Private CpuRemainSeconds As Integer
+    Private CpuCountdownStart As Long
     Private IsCpuUsageLoaded As Boolean
     Private IsProcessUsageLoaded As Boolean
-    Private ProcessThresholdPercent As Integer
-    Private LastProcessTime As Long
-    Private ProcessDurationSeconds As Integer
+    Private ProcessRemainSeconds As Integer
+    Private ProcessCountdownStart As Long
+    Private ProcessUsagePercent As Integer
     Private IsProcessExited As Boolean
     Private IsMonitorInputLoaded As Boolean
     ''' <summary>
     ''' Global again keeps a name declared inside MyTask from shadowing SystemNative.
     ''' </summary>
     Private InputInfo As Global.SystemNative.TaskSettings.LastInputInfo
-    Private PreviousIdleTime As Long
-    Private PreviousKernelTime As Long
-    Private PreviousUserTime As Long
-    Private CurrentIdleTime As Long
-    Private CurrentKernelTime As Long
-    Private CurrentUserTime As Long
-    Private ElapsedIdleTime As Long
-    Private ElapsedKernelTime As Long
-    Private ElapsedUserTime As Long
-    Private ProcessTimeCounter As System.Diagnostics.PerformanceCounter
-    Private NetworkTrafficCounter As System.Diagnostics.PerformanceCounter
-    Private LastNetworkBytes As Long
-    Private NetworkThresholdKbps As Integer
-    Private PendingStatusText As String
+    Private LastInputTick As Long
+    Private IdleStartTime As Long
+    Private DownloadedBytes As Long
+    Private UploadedBytes As Long
+    Private BytesReceived As Long
+    Private BytesSent As Long
+    Private LastBytesReceived As Long
+    Private LastBytesSent As Long
+    Private NetworkTrafficKbps As Long
+    Private BytesReceivedCounter As System.Diagnostics.PerformanceCounter
+    Private BytesSentCounter As System.Diagnostics.PerformanceCounter
+    Private NetworkCountdownStart As Long
+    Private NetworkRemainSeconds As Integer
+    Private NetworkAdapterName As String
     Private IsNetworkTrafficLoaded As Boolean
-    Private LastInputTime As Long
+    Private RestCountdownStart As Long
     Private TakeRestCount As Integer
     Private IsTakeRestLoaded As Boolean
     Private IsUsbEventLoaded As Boolean

@@ -354,7 +354,7 @@ Module TaskSettings
             Dim info As New LastInputInfo
             ' The API requires Size to hold the structure's byte size, 8 here, before the call.
             info.Size = Marshal.SizeOf(info)
-            info.IdleTime = 0
+            info.Time = 0
 
             ' If the call fails, elapsed stays 0 and the method returns True.
             If GetLastInputInfo(info) Then
@@ -362,7 +362,7 @@ Module TaskSettings
                 ' now is the time since that input in milliseconds.
                 ' Its 32 bits are read as a signed value, as Environment.TickCount gives the same
                 ' clock once it passes Integer.MaxValue after about 24.9 days.
-                lastInputTick = BitConverter.ToInt32(BitConverter.GetBytes(info.IdleTime), 0)
+                lastInputTick = BitConverter.ToInt32(BitConverter.GetBytes(info.Time), 0)
                 elapsed = (tickCount - lastInputTick)
             End If
 
@@ -384,7 +384,7 @@ Module TaskSettings
     <StructLayout(LayoutKind.Sequential)> _
     Public Structure LastInputInfo
         <MarshalAs(UnmanagedType.U4)> Public Size As Integer
-        <MarshalAs(UnmanagedType.U4)> Public IdleTime As UInteger
+        <MarshalAs(UnmanagedType.U4)> Public Time As UInteger
     End Structure
 
 #End Region
