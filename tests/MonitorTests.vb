@@ -184,7 +184,7 @@ Module MonitorTests
         SelectTab(form, "stiNetworkTraffic")
         Dim speed = form.lbiNetworkTrafficSpeed
         Check(WaitFor(Function() speed.Text Like "Сетевой трафик: #*kbps (D: #*; U: #*)", 10), "speed: " & speed.Text)
-        CheckWrongSideRestartsCount(form, form.CBNetworkTrafficLowrAbove, form.nudNetworkThreshold, form.nudNetworkDuration)
+        CheckWrongSideRestartsCount(form, form.CBNetworkTrafficLowerAbove, form.nudNetworkThreshold, form.nudNetworkDuration)
     End Sub
 
     ''' <summary>

@@ -29,11 +29,11 @@ Module RestTests
         Dim form As frmMain = OpenForm()
         SelectTab(form, "stiTakeRest")
         form.nudTakeRestInterval.Value = 7
-        form.chbTaskRestBeep.Checked = True
+        form.chbTakeRestBeep.Checked = True
         Dim other As frmMain = OpenForm()
         SelectTab(other, "stiTakeRest")
         Check(other.nudTakeRestInterval.Value = 7, "interval: " & other.nudTakeRestInterval.Value)
-        Check(other.chbTaskRestBeep.Checked, "beep kept")
+        Check(other.chbTakeRestBeep.Checked, "beep kept")
     End Sub
 
     Public Sub AutoMonitorTickWritesAndRemovesTheRunValue()

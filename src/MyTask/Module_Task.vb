@@ -220,7 +220,7 @@ Module Module_Task
             Dim nLastTickCount As Integer
             Dim nLastInputTime As Integer
             Dim rslt As Boolean
-            Dim LastIPutInfo As LASTINPUTINFO
+            Dim inputInfo As LASTINPUTINFO
 
             ' The tick count is read before the API call, so input arriving between the two reads
             ' can make the difference negative. A negative difference still rounds to 0 or below,
@@ -229,17 +229,17 @@ Module Module_Task
             nLastInputTime = 0
             dwIdleTime = 0
 
-            LastIPutInfo = New LASTINPUTINFO()
+            inputInfo = New LASTINPUTINFO()
             ' The API requires cbSize to hold the structure size before the call, or the call
             ' fails.
-            LastIPutInfo.cbSize = Marshal.SizeOf(LastIPutInfo)
-            LastIPutInfo.dwTime = 0
-            rslt = GetLastInputInfo(LastIPutInfo)
+            inputInfo.cbSize = Marshal.SizeOf(inputInfo)
+            inputInfo.dwTime = 0
+            rslt = GetLastInputInfo(inputInfo)
 
             If rslt Then
                 ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
                 ' same clock once it passes Integer.MaxValue after about 24.9 days.
-                nLastTickCount = BitConverter.ToInt32(BitConverter.GetBytes(LastIPutInfo.dwTime), 0)
+                nLastTickCount = BitConverter.ToInt32(BitConverter.GetBytes(inputInfo.dwTime), 0)
                 ' Both values are millisecond tick counts since boot, so their difference is the
                 ' idle time in milliseconds.
                 dwIdleTime = nTickCount - nLastTickCount

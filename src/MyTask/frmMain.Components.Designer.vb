@@ -16,7 +16,7 @@ Partial Class frmMain
     Friend WithEvents NetworkTrafficTimer As System.Windows.Forms.Timer
     Friend WithEvents TakeRestTimer As System.Windows.Forms.Timer
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
-    Friend WithEvents TMSIOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSMIOpen As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents TSMIExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportFileDialog As System.Windows.Forms.OpenFileDialog

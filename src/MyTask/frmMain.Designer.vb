@@ -79,7 +79,7 @@ Partial Class frmMain
         Me.lbiTakeRestRemainSecond = New DevComponents.DotNetBar.LabelItem
         Me.lbiTakeRestCounts = New DevComponents.DotNetBar.LabelItem
         Me.GroupBox6 = New System.Windows.Forms.GroupBox
-        Me.chbTaskRestBeep = New System.Windows.Forms.CheckBox
+        Me.chbTakeRestBeep = New System.Windows.Forms.CheckBox
         Me.chkRestAutoMonitor = New System.Windows.Forms.CheckBox
         Me.Label17 = New System.Windows.Forms.Label
         Me.nudTakeRestInterval = New System.Windows.Forms.NumericUpDown
@@ -95,7 +95,7 @@ Partial Class frmMain
         Me.lbiNetworkTrafficRemainSecond = New DevComponents.DotNetBar.LabelItem
         Me.GroupBox5 = New System.Windows.Forms.GroupBox
         Me.chbNetworkBeep = New System.Windows.Forms.CheckBox
-        Me.CBNetworkTrafficLowrAbove = New System.Windows.Forms.ComboBox
+        Me.CBNetworkTrafficLowerAbove = New System.Windows.Forms.ComboBox
         Me.chkNetworkTrafficLastInput = New System.Windows.Forms.CheckBox
         Me.Label12 = New System.Windows.Forms.Label
         Me.Label13 = New System.Windows.Forms.Label
@@ -174,7 +174,7 @@ Partial Class frmMain
         Me.NetworkTrafficTimer = New System.Windows.Forms.Timer(Me._components)
         Me.TakeRestTimer = New System.Windows.Forms.Timer(Me._components)
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me._components)
-        Me.TMSIOpen = New System.Windows.Forms.ToolStripMenuItem
+        Me.TSMIOpen = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.TSMIExit = New System.Windows.Forms.ToolStripMenuItem
         Me.ImportFileDialog = New System.Windows.Forms.OpenFileDialog
@@ -1025,7 +1025,7 @@ Partial Class frmMain
         'GroupBox6
         '
         Me.GroupBox6.BackColor = System.Drawing.SystemColors.Window
-        Me.GroupBox6.Controls.Add(Me.chbTaskRestBeep)
+        Me.GroupBox6.Controls.Add(Me.chbTakeRestBeep)
         Me.GroupBox6.Controls.Add(Me.chkRestAutoMonitor)
         Me.GroupBox6.Controls.Add(Me.Label17)
         Me.GroupBox6.Controls.Add(Me.nudTakeRestInterval)
@@ -1037,15 +1037,15 @@ Partial Class frmMain
         Me.GroupBox6.TabStop = False
         Me.GroupBox6.Text = "Trigger Conditions"
         '
-        'chbTaskRestBeep
+        'chbTakeRestBeep
         '
-        Me.chbTaskRestBeep.AutoSize = True
-        Me.chbTaskRestBeep.Location = New System.Drawing.Point(11, 197)
-        Me.chbTaskRestBeep.Name = "chbTaskRestBeep"
-        Me.chbTaskRestBeep.Size = New System.Drawing.Size(186, 21)
-        Me.chbTaskRestBeep.TabIndex = 30
-        Me.chbTaskRestBeep.Text = "Beep for the last 5 seconds"
-        Me.chbTaskRestBeep.UseVisualStyleBackColor = True
+        Me.chbTakeRestBeep.AutoSize = True
+        Me.chbTakeRestBeep.Location = New System.Drawing.Point(11, 197)
+        Me.chbTakeRestBeep.Name = "chbTakeRestBeep"
+        Me.chbTakeRestBeep.Size = New System.Drawing.Size(186, 21)
+        Me.chbTakeRestBeep.TabIndex = 30
+        Me.chbTakeRestBeep.Text = "Beep for the last 5 seconds"
+        Me.chbTakeRestBeep.UseVisualStyleBackColor = True
         '
         'chkRestAutoMonitor
         '
@@ -1178,7 +1178,7 @@ Partial Class frmMain
         '
         Me.GroupBox5.BackColor = System.Drawing.SystemColors.Window
         Me.GroupBox5.Controls.Add(Me.chbNetworkBeep)
-        Me.GroupBox5.Controls.Add(Me.CBNetworkTrafficLowrAbove)
+        Me.GroupBox5.Controls.Add(Me.CBNetworkTrafficLowerAbove)
         Me.GroupBox5.Controls.Add(Me.chkNetworkTrafficLastInput)
         Me.GroupBox5.Controls.Add(Me.Label12)
         Me.GroupBox5.Controls.Add(Me.Label13)
@@ -1204,14 +1204,14 @@ Partial Class frmMain
         Me.chbNetworkBeep.Text = "Beep for the last 5 seconds"
         Me.chbNetworkBeep.UseVisualStyleBackColor = True
         '
-        'CBNetworkTrafficLowrAbove
+        'CBNetworkTrafficLowerAbove
         '
-        Me.CBNetworkTrafficLowrAbove.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CBNetworkTrafficLowrAbove.FormattingEnabled = True
-        Me.CBNetworkTrafficLowrAbove.Location = New System.Drawing.Point(242, 48)
-        Me.CBNetworkTrafficLowrAbove.Name = "CBNetworkTrafficLowrAbove"
-        Me.CBNetworkTrafficLowrAbove.Size = New System.Drawing.Size(67, 25)
-        Me.CBNetworkTrafficLowrAbove.TabIndex = 45
+        Me.CBNetworkTrafficLowerAbove.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CBNetworkTrafficLowerAbove.FormattingEnabled = True
+        Me.CBNetworkTrafficLowerAbove.Location = New System.Drawing.Point(242, 48)
+        Me.CBNetworkTrafficLowerAbove.Name = "CBNetworkTrafficLowerAbove"
+        Me.CBNetworkTrafficLowerAbove.Size = New System.Drawing.Size(67, 25)
+        Me.CBNetworkTrafficLowerAbove.TabIndex = 45
         '
         'chkNetworkTrafficLastInput
         '
@@ -1936,15 +1936,15 @@ Partial Class frmMain
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TMSIOpen, Me.ToolStripSeparator1, Me.TSMIExit})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.TSMIOpen, Me.ToolStripSeparator1, Me.TSMIExit})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(109, 54)
         '
-        'TMSIOpen
+        'TSMIOpen
         '
-        Me.TMSIOpen.Name = "TMSIOpen"
-        Me.TMSIOpen.Size = New System.Drawing.Size(108, 22)
-        Me.TMSIOpen.Text = "Open"
+        Me.TSMIOpen.Name = "TSMIOpen"
+        Me.TSMIOpen.Size = New System.Drawing.Size(108, 22)
+        Me.TSMIOpen.Text = "Open"
         '
         'ToolStripSeparator1
         '

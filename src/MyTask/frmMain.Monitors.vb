@@ -463,13 +463,13 @@ Partial Public Class frmMain
 
 #End Region
 
-#Region "Networl Traffic"
+#Region "Network Traffic"
     Private Sub LoadNetworkSettings()
         Try
             Dim aList As New ArrayList()
             aList.Add("ниже#-#" & TaskSettings.EnumLowerAbove.Lower.ToString)
             aList.Add("выше#-#" & TaskSettings.EnumLowerAbove.Above.ToString)
-            W7MPCL.ComboBoxSetting.AddDataToComboBox(CBNetworkTrafficLowrAbove, aList)
+            W7MPCL.ComboBoxSetting.AddDataToComboBox(CBNetworkTrafficLowerAbove, aList)
         Catch
         End Try
 
@@ -483,7 +483,7 @@ Partial Public Class frmMain
         Catch
         End Try
 
-        CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.NetworkAboveLower
+        CBNetworkTrafficLowerAbove.SelectedValue = TaskSettings.NetworkAboveLower
 
         chkNetworkTrafficLastInput.Checked = TaskSettings.NetworkNoInput
         chbNetworkBeep.Checked = TaskSettings.NetworkBeep
@@ -547,7 +547,7 @@ Partial Public Class frmMain
             If NetworkRemainSeconds > 1 Then
                 ' Same rule as for processes. In "Lower" mode, traffic at or above the threshold
                 ' restarts the countdown; in "Above" mode, traffic below it does.
-                If (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso nudNetworkThreshold.Value <= NetworkTrafficKbps) OrElse (CBNetworkTrafficLowrAbove.SelectedValue = TaskSettings.EnumLowerAbove.Above.ToString AndAlso nudNetworkThreshold.Value > NetworkTrafficKbps) Then
+                If (CBNetworkTrafficLowerAbove.SelectedValue = TaskSettings.EnumLowerAbove.Lower.ToString AndAlso nudNetworkThreshold.Value <= NetworkTrafficKbps) OrElse (CBNetworkTrafficLowerAbove.SelectedValue = TaskSettings.EnumLowerAbove.Above.ToString AndAlso nudNetworkThreshold.Value > NetworkTrafficKbps) Then
                     NetworkCountdownStart = Environment.TickCount
                 End If
                 NetworkRemainSeconds = CInt(Convert.ToDouble(nudNetworkDuration.Value * 60) - (Environment.TickCount - NetworkCountdownStart) / 1000)
@@ -608,9 +608,9 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub CBNetworkTrafficLowrAbove_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBNetworkTrafficLowrAbove.SelectedIndexChanged
+    Private Sub CBNetworkTrafficLowerAbove_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBNetworkTrafficLowerAbove.SelectedIndexChanged
         If IsNetworkTrafficLoaded Then
-            TaskSettings.NetworkAboveLower = CBNetworkTrafficLowrAbove.SelectedValue.ToString
+            TaskSettings.NetworkAboveLower = CBNetworkTrafficLowerAbove.SelectedValue.ToString
         End If
     End Sub
 

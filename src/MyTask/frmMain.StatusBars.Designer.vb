@@ -9,7 +9,7 @@ Partial Class frmMain
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents CBProcessUsageLowerAbove As System.Windows.Forms.ComboBox
     Friend WithEvents Label23 As System.Windows.Forms.Label
-    Friend WithEvents CBNetworkTrafficLowrAbove As System.Windows.Forms.ComboBox
+    Friend WithEvents CBNetworkTrafficLowerAbove As System.Windows.Forms.ComboBox
     Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
     Friend WithEvents chkProcessUsageStartProcessExit As System.Windows.Forms.CheckBox
     Friend WithEvents StatusColumn As System.Windows.Forms.ColumnHeader
@@ -51,7 +51,7 @@ Partial Class frmMain
     Friend WithEvents lbiTakeRestStatus As DevComponents.DotNetBar.LabelItem
     Friend WithEvents lbiTakeRestRemainSecond As DevComponents.DotNetBar.LabelItem
     Friend WithEvents lbiTakeRestCounts As DevComponents.DotNetBar.LabelItem
-    Friend WithEvents chbTaskRestBeep As System.Windows.Forms.CheckBox
+    Friend WithEvents chbTakeRestBeep As System.Windows.Forms.CheckBox
     Friend WithEvents barNetworkTraffic As DevComponents.DotNetBar.Bar
     Friend WithEvents lbiNetworkTrafficStatus As DevComponents.DotNetBar.LabelItem
     Friend WithEvents lbiNetworkTrafficSpeed As DevComponents.DotNetBar.LabelItem

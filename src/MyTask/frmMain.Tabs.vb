@@ -167,7 +167,7 @@ Partial Public Class frmMain
 
 #Region "Tray Icon Menu"
 
-    Private Sub TMSIOpen_Click(sender As Object, e As EventArgs) Handles TMSIOpen.Click
+    Private Sub TSMIOpen_Click(sender As Object, e As EventArgs) Handles TSMIOpen.Click
 
 
         ' The tray icon is hidden while the window is shown, and MinimizeToTray does the reverse,
@@ -187,21 +187,21 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub OnTrayIconMouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
+    Private Sub TrayIcon_MouseClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
         ' Only the left button opens the window.
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
 
-            TMSIOpen.PerformClick()
+            TSMIOpen.PerformClick()
 
         End If
     End Sub
 
 
     '托盘双击
-    Private Sub OnTrayIconMouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseDoubleClick
+    Private Sub TrayIcon_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseDoubleClick
         If e.Button = System.Windows.Forms.MouseButtons.Left Then
 
-            TMSIOpen.PerformClick()
+            TSMIOpen.PerformClick()
 
         End If
 
@@ -308,7 +308,7 @@ Partial Public Class frmMain
             nudTakeRestInterval.Value = TaskSettings.RestInterval
         Catch
         End Try
-        chbTaskRestBeep.Checked = TaskSettings.RestBeep
+        chbTakeRestBeep.Checked = TaskSettings.RestBeep
         chkRestAutoMonitor.Checked = IsAutoMonitorSet(TaskSettings.EnumTaskType.Rest.ToString)
         OkButton.Enabled = True
         ' This flag gates saving the interval and is set only after the stored value is loaded.
@@ -348,7 +348,7 @@ Partial Public Class frmMain
             Dim remainSeconds As Integer = CInt(RestIntervalMinutes * 60 - (Environment.TickCount - RestCountdownStart) / 1000)
             lbiTakeRestRemainSecond.Text = "Осталось: " & remainSeconds & "s"
             System.Windows.Forms.Application.DoEvents()
-            If chbTaskRestBeep.Checked AndAlso remainSeconds <= ReminderSeconds Then Console.Beep()
+            If chbTakeRestBeep.Checked AndAlso remainSeconds <= ReminderSeconds Then Console.Beep()
             If remainSeconds <= 0 Then
                 ExecuteAction()
                 TakeRestCount += 1
@@ -365,8 +365,8 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub chbTaskRestBeep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbTaskRestBeep.CheckedChanged
-        TaskSettings.RestBeep = chbTaskRestBeep.Checked
+    Private Sub chbTakeRestBeep_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chbTakeRestBeep.CheckedChanged
+        TaskSettings.RestBeep = chbTakeRestBeep.Checked
     End Sub
 
     Private Sub chkRestAutoMonitor_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRestAutoMonitor.CheckedChanged

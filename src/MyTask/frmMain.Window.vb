@@ -127,11 +127,11 @@ Partial Public Class frmMain
             Me.MinimizeToTray()
         Else
             Me.ShowInTaskbar = True
-            ' Under Mono, the Show in TMSIOpen_Click raises Resize while the window is still
+            ' Under Mono, the Show in TSMIOpen_Click raises Resize while the window is still
             ' minimized, which hides it again above; the restore that follows then puts the window
             ' on screen with the form still hidden (the date/time picker is not drawn). Once
             ' restored, it is shown again.
-            If Me.Created AndAlso Not Me.Visible Then TMSIOpen.PerformClick()
+            If Me.Created AndAlso Not Me.Visible Then TSMIOpen.PerformClick()
         End If
     End Sub
 
