@@ -73,8 +73,8 @@ Module SchedulerTests
 
     Public Sub CommandLinePrefillsARunFileTask()
         ' As Program.Main sets it for: MyTask.exe T /bin/true
-        Program.LaunchTarget = "T"
-        Program.LaunchParameter = "/bin/true"
+        Program.LaunchTaskName = "T"
+        Program.LaunchFilePath = "/bin/true"
         Program.LaunchMode = "auto"
         Dim form As frmMain = OpenForm()
         Dim strip = CType(GetMember(form, "SuperTabControl1"), DevComponents.DotNetBar.SuperTabControl)

@@ -38,8 +38,8 @@ Module TestRunner
         Registry.CurrentUser.DeleteSubKeyTree("Software\" & Application.CompanyName, False)
         Registry.CurrentUser.DeleteSubKeyTree("Software\Microsoft\Windows\CurrentVersion\Run", False)
         File.Delete(LaunchLogPath)
-        Program.LaunchTarget = Nothing
-        Program.LaunchParameter = Nothing
+        Program.LaunchTaskName = Nothing
+        Program.LaunchFilePath = Nothing
         Program.LaunchMode = Nothing
         Program.IsRestLaunch = False
         Program.IsSessionEventLaunch = False

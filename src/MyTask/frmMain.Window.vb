@@ -35,13 +35,13 @@ Partial Public Class frmMain
         ' Both handlers are called directly with Nothing for sender and e, so they must not rely
         ' on either argument.
         Me.OnSelectedTabChanged(Nothing, Nothing)
-        ' Both LaunchTarget and LaunchParameter must be non-empty to prefill a RunFile task.
+        ' Both LaunchTaskName and LaunchFilePath must be non-empty to prefill a RunFile task.
         ' Otherwise the event-launch flags below are checked instead.
-        If Program.LaunchTarget <> "" AndAlso Program.LaunchParameter <> "" Then
-            txtTaskName.Text = Program.LaunchTarget
+        If Program.LaunchTaskName <> "" AndAlso Program.LaunchFilePath <> "" Then
+            txtTaskName.Text = Program.LaunchTaskName
             ' Selection is by the enum member's name, so the combo's values must hold those names.
             Me.cboActionType.SelectedValue() = W7MPCL.PublicEnum.EnumActionType.RunFile.ToString
-            txtFileURL.Text = Program.LaunchParameter
+            txtFileURL.Text = Program.LaunchFilePath
             txtRunningParameters.Text = Program.LaunchMode
         Else
             ' The window is minimized first, which sends it to the tray through frmMain_Resize.

@@ -12,8 +12,8 @@ Module Program
 
 #Region "Define"
 
-    Public LaunchTarget As String
-    Public LaunchParameter As String
+    Public LaunchTaskName As String
+    Public LaunchFilePath As String
     Public LaunchMode As String
     Public IsRestLaunch As Boolean = False
     Public IsSessionEventLaunch As Boolean = False
@@ -21,15 +21,15 @@ Module Program
 #End Region
 
     '../MyTask.exe {Rest?SessionEvent?USBEvent}
-    '../MyTask.exe TaskName TaskType {auto?manual}
+    '../MyTask.exe TaskName FilePath {auto?manual}
     <STAThread> _
     Sub Main(args() As String)
 
         Application.EnableVisualStyles()
         ' Must run before any window is created, so it stays ahead of the form construction.
         Application.SetCompatibleTextRenderingDefault(False)
-        Dim obje_style As New DevComponents.DotNetBar.StyleManager
-        DotNetBarColorSchemeType.SetDotNetBarColorSchemeStyle(obje_style)
+        Dim styleManager As New DevComponents.DotNetBar.StyleManager
+        DotNetBarColorSchemeType.SetDotNetBarColorSchemeStyle(styleManager)
 
         If args.Length = 1 Then
 
@@ -51,15 +51,15 @@ Module Program
             End Select
         ElseIf args.Length = 2 Then
 
-            LaunchTarget = args(0)
+            LaunchTaskName = args(0)
 
-            LaunchParameter = args(1)
+            LaunchFilePath = args(1)
             ' With two arguments the mode defaults to "auto". Four or more arguments are ignored
             ' entirely.
             LaunchMode = "auto"
         ElseIf args.Length = 3 Then
-            LaunchTarget = args(0)
-            LaunchParameter = args(1)
+            LaunchTaskName = args(0)
+            LaunchFilePath = args(1)
 
             LaunchMode = args(2)
 
