@@ -35,7 +35,7 @@ Module Module_Task
     Sub New()
         ' Both Split calls need the title to contain "-", or index 1 throws. Only the first two
         ' pieces are used. For example, a title "Foo - Bar" gives "Software\<Company>\Foo\Bar".
-        STRegLocation = "Software\" & Trim(My.Application.Info.CompanyName) & "\" & Trim(My.Application.Info.Title.ToString.Split("-")(0)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-")(1))
+        STRegLocation = "Software\" & Trim(My.Application.Info.CompanyName) & "\" & Trim(My.Application.Info.Title.Split("-")(0)) & "\" & Trim(My.Application.Info.Title.Split("-")(1))
     End Sub
 
     Public Property ReminderText() As String
@@ -219,7 +219,6 @@ Module Module_Task
             Dim nTickCount As Integer
             Dim nLastTickCount As Integer
             Dim nLastInputTime As Integer
-            Dim rslt As Boolean
             Dim inputInfo As LASTINPUTINFO
 
             ' The tick count is read before the API call, so input arriving between the two reads
@@ -234,9 +233,8 @@ Module Module_Task
             ' fails.
             inputInfo.cbSize = Marshal.SizeOf(inputInfo)
             inputInfo.dwTime = 0
-            rslt = GetLastInputInfo(inputInfo)
 
-            If rslt Then
+            If GetLastInputInfo(inputInfo) Then
                 ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
                 ' same clock once it passes Integer.MaxValue after about 24.9 days.
                 nLastTickCount = BitConverter.ToInt32(BitConverter.GetBytes(inputInfo.dwTime), 0)

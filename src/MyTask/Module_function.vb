@@ -16,7 +16,7 @@ Module Module_function
     ''' "-" or Split(...)(1) throws when the module first loads. For example, a title of "Foo - Bar"
     ''' gives "...\Foo\Bar".
     ''' </summary>
-    Private STRegLocation As String = "Software\" & Trim(My.Application.Info.CompanyName) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(0)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(1))
+    Private STRegLocation As String = "Software\" & Trim(My.Application.Info.CompanyName) & "\" & Trim(My.Application.Info.Title.Split("-"c)(0)) & "\" & Trim(My.Application.Info.Title.Split("-"c)(1))
 
     Public Enum EnumTaskType
         CPU
@@ -314,11 +314,10 @@ Module Module_function
             Dim vLASTINPUTINFO As New LASTINPUTINFO
             ' GetLastInputInfo requires cbSize to hold the structure size (8 bytes) before the
             ' call, otherwise it fails.
-            vLASTINPUTINFO.cbSize = CType(System.Runtime.InteropServices.Marshal.SizeOf(vLASTINPUTINFO), UInteger)
+            vLASTINPUTINFO.cbSize = System.Runtime.InteropServices.Marshal.SizeOf(vLASTINPUTINFO)
             vLASTINPUTINFO.dwTime = 0
             ' If the call fails, idleTicks stays 0 and the function reports input.
-            Dim vBoolean As Boolean = GetLastInputInfo(vLASTINPUTINFO)
-            If vBoolean Then
+            If GetLastInputInfo(vLASTINPUTINFO) Then
                 ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
                 ' same clock once it passes Int32.MaxValue after about 24.9 days.
                 plii = BitConverter.ToInt32(BitConverter.GetBytes(vLASTINPUTINFO.dwTime), 0)

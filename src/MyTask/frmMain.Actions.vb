@@ -94,7 +94,7 @@ Partial Public Class frmMain
             ' Program Files.
             ImportFileDialog.InitialDirectory = System.IO.Path.GetDirectoryName(txtFileURL.Text)
         Else
-            ImportFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString()
+            ImportFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
         End If
         If ImportFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then txtFileURL.Text = ImportFileDialog.FileName
     End Sub
@@ -396,9 +396,9 @@ Partial Public Class frmMain
                     ' The item's position in the list, not its text, picks the day. This only
                     ' works while FillWeekDays adds the days in the same Monday-first order that
                     ' ToDaysOfWeek expects. Days are OR-ed together as flags.
-                    targetDayOfWeek = targetDayOfWeek Or ToDaysOfWeek(clbWeekDay.Items.IndexOf(clbWeekDay.CheckedItems(CInt(Index))))
+                    targetDayOfWeek = targetDayOfWeek Or ToDaysOfWeek(clbWeekDay.Items.IndexOf(clbWeekDay.CheckedItems(Index)))
                 Next
-                CurrentTask.Triggers.Add(New TaskScheduler.WeeklyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), CType(targetDayOfWeek, TaskScheduler.DaysOfTheWeek), Convert.ToInt16(nudWeek.Value)))
+                CurrentTask.Triggers.Add(New TaskScheduler.WeeklyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), targetDayOfWeek, Convert.ToInt16(nudWeek.Value)))
             ElseIf strTrigger = "EveryMonth" Then
 
                 Dim targetMonthOfYear() As Integer = Nothing
@@ -409,7 +409,7 @@ Partial Public Class frmMain
                     ' The array grows by one slot for each checked day. Each checked item's text
                     ' must convert to an Integer day number.
                     ReDim Preserve targetMonthOfYear(Index)
-                    targetMonthOfYear(Index) = CInt(clbMonthDay.CheckedItems(CInt(Index)))
+                    targetMonthOfYear(Index) = CInt(clbMonthDay.CheckedItems(Index))
                 Next
                 CurrentTask.Triggers.Add(New TaskScheduler.MonthlyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), targetMonthOfYear))
             ElseIf strTrigger = "Logon" Then

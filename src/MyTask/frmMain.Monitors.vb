@@ -419,15 +419,12 @@ Partial Public Class frmMain
     End Function
 
     Private Function GetIdleTime() As Long
-        Dim LastInputTicks As Long
         Try
             ' GetLastInputInfo requires Size to be set to the structure size before the call.
             InputInfo.Size = Marshal.SizeOf(InputInfo)
-            Dim executed = TaskSettings.GetLastInputInfo(InputInfo)
-            If Not executed Then Return 0
+            If Not TaskSettings.GetLastInputInfo(InputInfo) Then Return 0
             ' Time's 32 bits are read as a signed value, as Environment.TickCount gives them.
-            LastInputTicks = Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.Time), 0)
-            Return LastInputTicks
+            Return Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.Time), 0)
         Catch
         End Try
         Return 0

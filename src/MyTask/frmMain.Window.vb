@@ -73,14 +73,12 @@ Partial Public Class frmMain
 
     Private Sub ApplyDpiScaling()
         Dim dpiScale As Single
-        Dim scaledIconSize As Single
         Dim iconSize As Integer
 
         dpiScale = DPI.GetDPIScale() '获取DPI系数
         ' Example: at 125% the scale is 1.25, so 24 * 1.25 gives 30-pixel tab icons. CInt rounds
         ' to the nearest whole number.
-        scaledIconSize = 24 * dpiScale
-        iconSize = CInt(scaledIconSize)
+        iconSize = CInt(24 * dpiScale)
 
         Me.stiScheduledTask.Image = MyClsIcon.ResizeImage(AppResources.Task32, iconSize, iconSize)
 

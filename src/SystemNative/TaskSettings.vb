@@ -21,7 +21,7 @@ Module TaskSettings
     ''' "Company" gives Software\Company\Tool\Monitor, and text after a second hyphen is dropped.
     ''' The title must contain a hyphen, or indexing part 1 throws while the module initializes.
     ''' </summary>
-    Private RegistryKeyPath As String = "Software\" & Trim((My.Application.Info.CompanyName)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(0)) & "\" & Trim(My.Application.Info.Title.ToString.Split("-"c)(1))
+    Private RegistryKeyPath As String = "Software\" & Trim(My.Application.Info.CompanyName) & "\" & Trim(My.Application.Info.Title.Split("-"c)(0)) & "\" & Trim(My.Application.Info.Title.Split("-"c)(1))
 
 #End Region
 
@@ -366,7 +366,7 @@ Module TaskSettings
                 elapsed = (tickCount - lastInputTick)
             End If
 
-            If CInt((CDbl(elapsed) / 1000.0)) = 0 Then
+            If CInt(elapsed / 1000.0) = 0 Then
                 Return True
             End If
         Catch
