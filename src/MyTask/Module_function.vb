@@ -309,7 +309,7 @@ Module Module_function
     Public Function KeyboardMouseInput() As Boolean
         Try
             Dim systemTicks As Int32 = Environment.TickCount
-            Dim plii As Int32 = 0
+            Dim lastInputTick As Int32 = 0
             Dim idleTicks As Int32 = 0
             Dim vLASTINPUTINFO As New LASTINPUTINFO
             ' GetLastInputInfo requires cbSize to hold the structure size (8 bytes) before the
@@ -320,10 +320,10 @@ Module Module_function
             If GetLastInputInfo(vLASTINPUTINFO) Then
                 ' dwTime's 32 bits are read as a signed value, as Environment.TickCount gives the
                 ' same clock once it passes Int32.MaxValue after about 24.9 days.
-                plii = BitConverter.ToInt32(BitConverter.GetBytes(vLASTINPUTINFO.dwTime), 0)
+                lastInputTick = BitConverter.ToInt32(BitConverter.GetBytes(vLASTINPUTINFO.dwTime), 0)
                 ' Both tick values come from the same millisecond counter since boot, so the
                 ' difference is the idle time in milliseconds.
-                idleTicks = systemTicks - plii
+                idleTicks = systemTicks - lastInputTick
             End If
             Dim idletimeSecond As Double = idleTicks / 1000.0R
             If CInt(idletimeSecond) = 0 Then

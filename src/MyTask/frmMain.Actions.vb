@@ -401,17 +401,17 @@ Partial Public Class frmMain
                 CurrentTask.Triggers.Add(New TaskScheduler.WeeklyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), targetDayOfWeek, Convert.ToInt16(nudWeek.Value)))
             ElseIf strTrigger = "EveryMonth" Then
 
-                Dim targetMonthOfYear() As Integer = Nothing
+                Dim targetDaysOfMonth() As Integer = Nothing
                 Dim Index As Byte
                 ' If no day of the month is checked, this throws an OverflowException in the same
                 ' way as the weekly loop.
                 For Index = 0 To CByte(clbMonthDay.CheckedItems.Count - 1)
                     ' The array grows by one slot for each checked day. Each checked item's text
                     ' must convert to an Integer day number.
-                    ReDim Preserve targetMonthOfYear(Index)
-                    targetMonthOfYear(Index) = CInt(clbMonthDay.CheckedItems(Index))
+                    ReDim Preserve targetDaysOfMonth(Index)
+                    targetDaysOfMonth(Index) = CInt(clbMonthDay.CheckedItems(Index))
                 Next
-                CurrentTask.Triggers.Add(New TaskScheduler.MonthlyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), targetMonthOfYear))
+                CurrentTask.Triggers.Add(New TaskScheduler.MonthlyTrigger(CShort(startTime.Hour), CShort(startTime.Minute), targetDaysOfMonth))
             ElseIf strTrigger = "Logon" Then
                 CurrentTask.Triggers.Add(New TaskScheduler.OnLogonTrigger)
             End If
