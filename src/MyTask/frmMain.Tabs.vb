@@ -340,8 +340,8 @@ Partial Public Class frmMain
     Private Sub TakeRestTimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TakeRestTimer.Tick
         TakeRestTimer.Enabled = False
         If IsMonitoringEnabled Then
-            ' The interval counts from RestCountdownStart; a long pause in input counts as a rest and
-            ' starts it again, so it counts down only while the user is at the computer.
+            ' The interval counts from RestCountdownStart; a long pause in input counts as a rest
+            ' and starts it again, so it counts down only while the user is at the computer.
             If GetIdleTime() >= RestPauseSeconds * 1000 Then
                 RestCountdownStart = Environment.TickCount
             End If
