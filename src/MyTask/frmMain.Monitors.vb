@@ -423,8 +423,7 @@ Partial Public Class frmMain
             ' GetLastInputInfo requires Size to be set to the structure size before the call.
             InputInfo.Size = Marshal.SizeOf(InputInfo)
             If Not TaskSettings.GetLastInputInfo(InputInfo) Then Return 0
-            ' Time's 32 bits are read as a signed value, as Environment.TickCount gives them.
-            Return Environment.TickCount - BitConverter.ToInt32(BitConverter.GetBytes(InputInfo.Time), 0)
+            Return Environment.TickCount - InputInfo.Time
         Catch
         End Try
         Return 0

@@ -360,9 +360,7 @@ Module TaskSettings
             If GetLastInputInfo(info) Then
                 ' The field is used as the tick count of the last input, so the difference from
                 ' now is the time since that input in milliseconds.
-                ' Its 32 bits are read as a signed value, as Environment.TickCount gives the same
-                ' clock once it passes Integer.MaxValue after about 24.9 days.
-                lastInputTick = BitConverter.ToInt32(BitConverter.GetBytes(info.Time), 0)
+                lastInputTick = info.Time
                 elapsed = (tickCount - lastInputTick)
             End If
 
@@ -379,12 +377,14 @@ Module TaskSettings
     End Function
 
     ''' <summary>
-    ''' The layout must match Win32 LASTINPUTINFO: two 32-bit fields, in this order.
+    ''' The layout must match Win32 LASTINPUTINFO: two 32-bit fields, in this order. Time is held
+    ''' as a signed value, as Environment.TickCount gives the same clock once it passes
+    ''' Integer.MaxValue after about 24.9 days.
     ''' </summary>
     <StructLayout(LayoutKind.Sequential)> _
     Public Structure LastInputInfo
         <MarshalAs(UnmanagedType.U4)> Public Size As Integer
-        <MarshalAs(UnmanagedType.U4)> Public Time As UInteger
+        <MarshalAs(UnmanagedType.U4)> Public Time As Integer
     End Structure
 
 #End Region
